@@ -8,16 +8,6 @@ Public Class CoreBitmaps
     Private mResourceBrushes() As TextureBrush
     Private mlNoResourceBrushes As Integer
 
-#Region "API Calls"
-    Private Declare Function SetDIBitsToDevice Lib "gdi32.dll" ( _
-    ByVal hdc As Integer, _
-    ByVal x As Integer, ByVal y As Integer, ByVal dx As Integer, _
-    ByVal dy As Integer, ByVal SrcX As Integer, ByVal SrcY As Integer, _
-    ByVal Scan As Integer, ByVal NumScans As Integer, _
-    ByVal Bits As IntPtr, ByVal BitsInfo As IntPtr, _
-    ByVal wUsage As Integer) As Integer
-#End Region
-
 
 #Region "Properties"
     ''' <summary>
@@ -43,8 +33,8 @@ Public Class CoreBitmaps
     End Enum
 
     ''' <summary>
-    ''' FreeImage decodes the PCX, then its DIB bits are drawn into a new Bitmap through the
-    ''' Graphics device context.
+    ''' FreeImage decodes the PCX, then writes its pixels top-down as 32 bits a pixel straight into
+    ''' a new Bitmap's locked buffer.
     ''' </summary>
     Private Shared Function getBitmapFromPCX(ByVal iFileName As String) As Bitmap
         'Purpose : Uses Freeimage.dll to load pcx files into a bitmap.
@@ -53,20 +43,13 @@ Public Class CoreBitmaps
             Dim FreeImage As New freeImage_Wrapper()
 
             'Load PCX image using Freeimage.dll
-            Dim loadedbitmap As Integer = freeImage_Wrapper.FreeImage_Load(iType, iFileName, 0)
+            Dim loadedbitmap As IntPtr = freeImage_Wrapper.FreeImage_Load(iType, iFileName, 0)
 
             Dim bitmapDotNet As Bitmap = New Bitmap(Convert.ToInt32(freeImage_Wrapper.FreeImage_GetWidth(loadedbitmap)), Convert.ToInt32(freeImage_Wrapper.FreeImage_GetHeight(loadedbitmap)))
-            Dim newgraphics As Graphics = Graphics.FromImage(bitmapDotNet)
-            Dim hdc As IntPtr = newgraphics.GetHdc()
-            Dim bits As IntPtr = freeImage_Wrapper.FreeImage_GetBits(loadedbitmap)
-            Dim bits2 As IntPtr = freeImage_Wrapper.FreeImage_GetInfo(loadedbitmap)
-
-            ' Copies every scan line from row 0. The HDC stays locked until ReleaseHdc, so the
-            ' bitmap must not be used before then.
-            SetDIBitsToDevice(hdc.ToInt32(), 0, 0, bitmapDotNet.Width, bitmapDotNet.Height, 0, 0, 0, _
-            bitmapDotNet.Height, bits, bits2, DIB_RGB_COLORS)
-
-            newgraphics.ReleaseHdc(hdc)
+            Dim bits As Imaging.BitmapData = bitmapDotNet.LockBits(New Rectangle(0, 0, bitmapDotNet.Width, bitmapDotNet.Height), _
+                Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
+            freeImage_Wrapper.FreeImage_ConvertToRawBits(bits.Scan0, loadedbitmap, bits.Stride, 32, &HFF0000, &HFF00, &HFF, True)
+            bitmapDotNet.UnlockBits(bits)
 
             'Release all structures that are being used by Freeimage.dll
             freeImage_Wrapper.FreeImage_Unload(loadedbitmap)
@@ -126,7 +109,7 @@ Public Class CoreBitmaps
             Trace.WriteLine("Loading " & sModLoad & " Bitmaps: from:")
             Trace.Indent()
             For i = 0 To sRootArtPath.GetUpperBound(0)
-                Trace.WriteLine(Options.RootCiv3Path & sRootArtPath(i) & "Art\")
+                Trace.WriteLine(Globals.Options.RootCiv3Path & sRootArtPath(i) & "Art\")
             Next
             Trace.Unindent()
         End If

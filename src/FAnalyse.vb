@@ -355,7 +355,7 @@ Public Class FAnalyse
 
             'add resource/bonus info
             For i = 0 To currentMap.NoOfResources - 1
-                lvItem(0).SubItems.Add(.Resources(i).ToString)
+                lvItem(0).SubItems.Add(.AmountOfResource(i).ToString)
             Next i
 
         End With
@@ -378,7 +378,7 @@ Public Class FAnalyse
 
                 'add resource/bonus info
                 For i = 0 To currentMap.NoOfResources - 1
-                    lvItem(lContCounter).SubItems.Add(.Resources(i).ToString)
+                    lvItem(lContCounter).SubItems.Add(.AmountOfResource(i).ToString)
                 Next i
 
             End With
@@ -591,7 +591,7 @@ Public Class FAnalyse
                         ' Dropdown position i maps to resource index mlStrategicRes(i), not to i.
                         If dropDownStrats.GetItemChecked(i) Then
                             mGraph.addColValue(j, _
-                               currentMap.GetResource(mlStrategicRes(i)).Name, thisContinent.Resources(mlStrategicRes(i)))
+                               currentMap.GetResource(mlStrategicRes(i)).Name, thisContinent.AmountOfResource(mlStrategicRes(i)))
                         End If
                     Next i
                 End If
@@ -605,7 +605,7 @@ Public Class FAnalyse
                         If dropDownLuxes.GetItemChecked(i) Then
 
                             mGraph.addColValue(j, _
-                               currentMap.GetResource(mlLuxuryRes(i)).Name, thisContinent.Resources(mlLuxuryRes(i)))
+                               currentMap.GetResource(mlLuxuryRes(i)).Name, thisContinent.AmountOfResource(mlLuxuryRes(i)))
                         End If
                     Next i
                 End If
@@ -618,7 +618,7 @@ Public Class FAnalyse
                     For i = 0 To u
                         If dropDownBonuses.GetItemChecked(i) Then
                             mGraph.addColValue(j, _
-                               currentMap.GetResource(mlBonusRes(i)).Name, thisContinent.Resources(mlBonusRes(i)))
+                               currentMap.GetResource(mlBonusRes(i)).Name, thisContinent.AmountOfResource(mlBonusRes(i)))
                         End If
                     Next i
                 End If
@@ -779,7 +779,7 @@ Public Class FAnalyse
         Me.Icon = New Icon(myAssembly.GetManifestResourceStream("FenreTor.analyse.ico"))
 
         With Globals.Options.PrefsAnalyse
-            Me.Size = .Size
+            If Not .Size.Equals(New Size(0, 0)) Then Me.Size = .Size
             ' A saved location of (0,0) is treated as none saved, and the designer location
             ' (50,250) with manual start position is kept.
             If Not .Location.Equals(New Point(0, 0)) Then

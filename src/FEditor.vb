@@ -323,7 +323,7 @@ Public Class FEditor
                 Case EditorState.ToolState.Arrow
                     'temp test of map analysis
                     If thisAnalyser IsNot Nothing Then
-                        Dim cont As Integer = ownerMap.TileInfo(tileno).Continent
+                        Dim cont As Integer = ownerMap.Tile(tileno).Continent
                         thisAnalyser.selectContinent(cont)
                     End If
                     If Globals.MapMakerMain.tbutTileInfo.Pushed Then Globals.TilePropertyPage.showPropertyPage(Me, tileno)
@@ -604,7 +604,7 @@ Public Class FEditor
             Globals.Output.AddMessage(ownerMap.Name, _
                 "changed terrain to " & _
                 ownerMap.TerrainPlusName(terrainID) & _
-                " tile(" & ownerMap.tileInfo(tileNo).cordString & _
+                " tile(" & ownerMap.Tile(tileNo).cordString & _
                 ") " & mState.BrushSize.ToString)
         End If
     End Sub

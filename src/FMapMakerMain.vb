@@ -77,13 +77,14 @@ Partial Public Class FMapMakerMain
         ' window size and location come from Options.
         ReadOptionsXML()
 
-        Output.InitOutput(TextBoxOutput, Options.NoOutputStrings)
+        Output.InitOutput(TextBoxOutput, Globals.Options.NoOutputStrings)
 
         If InitialiseGraphics() Then
             ' The saved size and location are applied only once graphics have initialised. On
-            ' failure the form closes without touching them.
-            Me.Size = Options.PrefsMapMakerMain.Size
-            Me.Location = Options.PrefsMapMakerMain.Location
+            ' failure the form closes without touching them. A saved size of 0,0 counts as never
+            ' saved.
+            If Not Globals.Options.PrefsMapMakerMain.Size.Equals(New Size(0, 0)) Then Me.Size = Globals.Options.PrefsMapMakerMain.Size
+            Me.Location = Globals.Options.PrefsMapMakerMain.Location
 
             updateFileMenuList()
             StatusBarMain.ShowPanels = True
@@ -105,7 +106,7 @@ Partial Public Class FMapMakerMain
         ' Walks from 5 down to 0 and always inserts at the top, so the finished submenu reads &1
         ' to &6 in ascending order. Empty slots are skipped.
         For l = 5 To 0 Step -1
-            Dim s As String = Options(l)
+            Dim s As String = Globals.Options(l)
             If s <> "" Then
                 MenuItemFileList.Visible = True
                 MenuItemFileSep2.Visible = True
@@ -208,7 +209,7 @@ Partial Public Class FMapMakerMain
         Cursor.Current = Cursors.WaitCursor
         Dim NEditor As New FEditor(sFilename)
         If NEditor.Map.IsLoaded Then
-            Options.AddFilePath(sFilename)
+            Globals.Options.AddFilePath(sFilename)
             updateFileMenuList()
             NEditor.MdiParent = Me
             NEditor.Show()
@@ -289,7 +290,7 @@ Partial Public Class FMapMakerMain
                             ' Update mapname etc.
                             Editor.Text = Editor.Map.Name
 
-                            Options.AddFilePath(.FileName)
+                            Globals.Options.AddFilePath(.FileName)
                             updateFileMenuList()
                             Output.AddMessage(sMapName, "Saved as " & Editor.Map.Name)
                         End If
@@ -521,7 +522,7 @@ Partial Public Class FMapMakerMain
         Dim mi As MenuItem = CType(sender, MenuItem)
         ' The clicked item's position in the submenu is used as the index into msPrevFilePathList.
         ' That matches the numbered path only while the non-empty entries run from 0 with no gaps.
-        loadEditor(Options.msPrevFilePathList(mi.Index))
+        loadEditor(Globals.Options.msPrevFilePathList(mi.Index))
     End Sub
 
     ' ** Edit **
@@ -799,7 +800,7 @@ Partial Public Class FMapMakerMain
     Private Sub FMapMakerMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Size and location are copied into Options before WriteOptionsXML, so the next Load
         ' restores them.
-        With Options.PrefsMapMakerMain
+        With Globals.Options.PrefsMapMakerMain
             .Size = Me.Size
             .Location = Me.Location
         End With

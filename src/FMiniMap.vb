@@ -93,7 +93,7 @@ Public Class FMiniMap
             If Not .PrefsMiniMap.Location.Equals(New Point(0, 0)) Then
                 Location = .PrefsMiniMap.Location
             End If
-            Size = .PrefsMiniMap.Size
+            If Not .PrefsMiniMap.Size.Equals(New Size(0, 0)) Then Size = .PrefsMiniMap.Size
             tbutRefresh.Pushed = .UpdateMiniMap
         End With
     End Sub

@@ -32,7 +32,7 @@ Public Class FPropertyPageMap
 
 
             TextBoxScenarioFolders.Text = .ScenarioSearchFolders
-            If Options.ShowInternalCords = True Then
+            If Globals.Options.ShowInternalCords = True Then
                 LabelSize.Text = .Width.ToString & " x " & .Height.ToString
             Else
                 ' Outside internal coordinates the width is shown doubled, e.g. internal 50 x 80
@@ -92,7 +92,7 @@ Public Class FPropertyPageMap
 
     Private Sub FPropertyPageMap_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Trace.WriteLine("FPropertyPageMap_Closing")
-        With Options.PrefsMapPage
+        With Globals.Options.PrefsMapPage
             ' The position is saved on Closing and read back on Load. StartPosition is Manual, so
             ' the saved Location is used.
             .Location = Me.Location
@@ -100,7 +100,7 @@ Public Class FPropertyPageMap
     End Sub
 
     Private Sub FPropertyPageMap_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        With Options.PrefsMapPage
+        With Globals.Options.PrefsMapPage
             Me.Location = .Location
         End With
     End Sub

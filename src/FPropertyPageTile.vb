@@ -131,7 +131,7 @@ Public Class FPropertyPageTile
 			ComboResources.Items.AddRange(straGoods)
 			ComboResources.SelectedItem = .GetResource(thisTile.Resource).Name
 
-			If Options.ShowInternalCords = True Then
+			If Globals.Options.ShowInternalCords = True Then
 				LabelXYcord.Text = thisTile.XCoOrd.ToString & ", " & thisTile.YCoOrd.ToString
 			Else
 				LabelXYcord.Text = thisTile.FakeXCoOrd.ToString & ", " & thisTile.YCoOrd.ToString
@@ -264,7 +264,7 @@ Public Class FPropertyPageTile
 		tmpMgr = Nothing
 	End Sub
 	Private Sub FPropertyPageTile_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		Options.PrefsTilePage.Location = Me.Location
+		Globals.Options.PrefsTilePage.Location = Me.Location
 		' Handlers write to the map at once, so closing with DataChanged still set rolls the tile
 		' back. OK and Apply clear the flag first, which is what keeps the changes.
 		If mfDataChanged Then
@@ -274,9 +274,9 @@ Public Class FPropertyPageTile
 		End If
 	End Sub
 	Private Sub FPropertyPageTile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		With Options.PrefsTilePage
+		With Globals.Options.PrefsTilePage
 			' A saved location of 0,0 counts as unset, so the designer location is kept.
-			If Not .Location.Equals(New Drawing.Point(0, 0)) Then Me.Location = Options.PrefsTilePage.Location
+			If Not .Location.Equals(New Drawing.Point(0, 0)) Then Me.Location = Globals.Options.PrefsTilePage.Location
 		End With
 	End Sub
 

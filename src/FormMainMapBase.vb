@@ -40,11 +40,11 @@ Public Class FormMainMapBase
         Dim paths(1) As String
         Select Case ownerMap.Mode
             Case Map.BICMode.BIX
-                paths(0) = Options.RootCiv3Path & "CIV3PTW\"
+                paths(0) = Globals.Options.RootCiv3Path & "CIV3PTW\"
             Case Map.BICMode.BIQ
-                paths(0) = Options.RootCiv3Path & "Conquests\"
+                paths(0) = Globals.Options.RootCiv3Path & "Conquests\"
         End Select
-        paths(1) = Options.RootCiv3Path
+        paths(1) = Globals.Options.RootCiv3Path
 
         Dim internalActionRequired As Boolean
         internalActionRequired = mCoreBitmaps.loadBitmaps(paths, ownerMap.NoOfDefaultResources(), False)
@@ -95,7 +95,7 @@ Public Class FormMainMapBase
                 g.FillRectangle(dstTextureBrush, imgDstRect)
 
                 ' Display receptacle for starting location markers
-                If (Options.mOverlays.StartLocs) Then
+                If (Globals.Options.mOverlays.StartLocs) Then
                     If (dtile.Bonuses And Map.BonusBits.StartLoc) = Map.BonusBits.StartLoc Then
                         srcTextureBrush = getStartGfx()
                         srcTextureBrush.ResetTransform()
@@ -114,11 +114,11 @@ Public Class FormMainMapBase
 
                 ' Display resource, if any. This is shifted half a tile, and have
                 ' their own IconNumber
-                If (Options.mOverlays.Resources) Then
+                If (Globals.Options.mOverlays.Resources) Then
                     ResourceNo = dtile.Resource
                     ' A value of -1 means the tile has no resource.
                     If (ResourceNo > -1) Then
-                        srcTextureBrush = mCoreBitmaps.item(ownerMap.GetResource(ResourceNo).IconNo)
+                        srcTextureBrush = mCoreBitmaps.getResGfx(ownerMap.GetResource(ResourceNo).IconNo)
                         srcTextureBrush.ResetTransform()
                         srcTextureBrush.TranslateTransform(imgDstRect.X - 8, imgDstRect.Y - 8)
                         ' The area is 32x32, since Width is used for both sides.

@@ -1033,7 +1033,7 @@ Public Class Map
             End If
 
             ' copy the remaining data behind the tiles
-            Array.Copy(mRecordByteArray, mlCONTstartbyte, reccord, tilestart, reccord.Length - (tilestart + 1))
+            Array.Copy(mRecordByteArray, mlCONTstartbyte, reccord, tilestart, reccord.Length - tilestart)
 
             ' The bytes from the CONT tag to the end of the loaded file were copied in after
             ' the new tile data. This only lines up because CONT directly follows the TILE

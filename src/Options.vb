@@ -98,8 +98,9 @@ End Class
   End Property
 
   Public Sub AddFilePath(ByVal FilePath2Add As String)
-    ' Only paths with a backslash after the first character are recorded. Other paths are ignored.
-    If FilePath2Add.LastIndexOf("\") > 0 Then
+    ' Only paths with a directory separator after the first character are recorded. Other paths
+    ' are ignored.
+    If FilePath2Add.LastIndexOf(IO.Path.DirectorySeparatorChar) > 0 Then
       'See if it already exists
       Dim i As Integer
       ' When the path is not found, iOK stays 5, so every entry shifts down and slot 5 drops off.

@@ -219,7 +219,7 @@ Public Class sharedGFX
         cCol = maxXYscreen.X \ 32
         cRow = maxXYscreen.Y \ 16
 
-        bmpGrid = New Bitmap(maxXYscreen.X, maxXYscreen.Y, PixelFormat.Format24bppRgb)
+        bmpGrid = New Bitmap(maxXYscreen.X, maxXYscreen.Y, PixelFormat.Format32bppArgb)
         gMapGFX = Graphics.FromImage(bmpGrid)
 
         pGrid = New Pen(Color.FromArgb(99, 97, 99), 1)
@@ -294,7 +294,8 @@ Public Class sharedGFX
             ' Manifest names include the root namespace. Renaming a file or the namespace makes
             ' the stream Nothing and the Bitmap or Icon constructor fail.
             mBmapMouseMap = New Bitmap(.GetManifestResourceStream("FenreTor.IsoMap32x16.bmp"))
-            bmpTile = New Bitmap(.GetManifestResourceStream("FenreTor.Tile32x16bw.bmp"))
+            ' Copied into a 32bpp ARGB bitmap: Mono's MakeTransparent keys out colours only in those.
+            bmpTile = New Bitmap(New Bitmap(.GetManifestResourceStream("FenreTor.Tile32x16bw.bmp")))
             ' Icons are stored by the numeric value of Map.BICMode, which getIcon assumes lies
             ' between 0 and 2.
             mIcons(Map.BICMode.BIC) = New Icon(.GetManifestResourceStream("FenreTor.BICedit.ico"))
@@ -352,7 +353,7 @@ Public Class sharedGFX
         objAssem = [Assembly].GetExecutingAssembly
         ' Nine 32x16 overlays stacked from y=0 to 143, then the start graphic at y=144. Magenta is
         ' the sheet's transparent colour.
-        bmapMapGfx1 = New Bitmap(objAssem.GetManifestResourceStream("FenreTor.mapGfx1.bmp"))
+        bmapMapGfx1 = New Bitmap(New Bitmap(objAssem.GetManifestResourceStream("FenreTor.mapGfx1.bmp")))
         objAssem = Nothing
         bmapMapGfx1.MakeTransparent(Color.Magenta)
 
@@ -491,12 +492,12 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.SnowyMountains), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.SnowyMountains) = New TextureBrush(imapBase)
+                mTileCurrentTextures(Map.terrainTypePlus.SnowyMountains) = New TextureBrush(imapBase)
 
             Else
                 mTileCurrentTextures(Map.terrainType.Mountains) = _
                     New TextureBrush(mTileColorBitmaps(Map.terrainType.Mountains))
-                mTileCurrentTextures(Map.terrainType.SnowyMountains) = _
+                mTileCurrentTextures(Map.terrainTypePlus.SnowyMountains) = _
                     New TextureBrush(mTileColorBitmaps(Map.terrainType.Mountains))
             End If
 
@@ -508,7 +509,7 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.Forest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.GrasslandForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.Forest) = _
                     New TextureBrush(imapBase)
 
                 'tundra forest...
@@ -516,7 +517,7 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.Forest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.TundraForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.ForestOnPlains) = _
                     New TextureBrush(imapBase)
 
                 'hills forest...
@@ -524,28 +525,28 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.Forest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.HillsForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.ForestOnTundra) = _
                     New TextureBrush(imapBase)
             Else
-                mTileCurrentTextures(Map.terrainType.GrasslandForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
-                mTileCurrentTextures(Map.terrainType.TundraForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
-                mTileCurrentTextures(Map.terrainType.HillsForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
+                mTileCurrentTextures(Map.terrainTypePlus.Forest) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
+                mTileCurrentTextures(Map.terrainTypePlus.ForestOnPlains) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
+                mTileCurrentTextures(Map.terrainTypePlus.ForestOnTundra) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
             End If
 
             'jungle...
             If .Jungle And .SwitchAll Then
-                imapBase = New Bitmap(mTileColorBitmaps(Map.terrainType.PlainsForest))
+                imapBase = New Bitmap(mTileColorBitmaps(Map.terrainTypePlus.Jungle))
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.Jungle), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.PlainsForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.Jungle) = _
                     New TextureBrush(imapBase)
             Else
-                mTileCurrentTextures(Map.terrainType.PlainsForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.PlainsForest))
+                mTileCurrentTextures(Map.terrainTypePlus.Jungle) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Jungle))
             End If
 
             'plain-flat forest, and deep snow...
@@ -554,10 +555,10 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.BonusGL), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.DeepSnow) = _
+                mTileCurrentTextures(Map.terrainTypePlus.BonusGL) = _
                     New TextureBrush(imapBase)
             Else
-                mTileCurrentTextures(Map.terrainType.DeepSnow) = _
+                mTileCurrentTextures(Map.terrainTypePlus.BonusGL) = _
                     New TextureBrush(mTileColorBitmaps(Map.terrainType.Grassland))
             End If
 
@@ -568,30 +569,30 @@ Public Class sharedGFX
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.PineForest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.GrasslandPineForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.PineForest) = _
                     New TextureBrush(imapBase)
 
                 imapBase = New Bitmap(mTileColorBitmaps(Map.terrainType.Plains))
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.PineForest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.TundraPineForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.PineForestOnPlains) = _
                     New TextureBrush(imapBase)
 
                 imapBase = New Bitmap(mTileColorBitmaps(Map.terrainType.Tundra))
                 gTile = Graphics.FromImage(imapBase)
                 gTile.DrawImageUnscaled(OverlayGfx(MapGfxOverlays.OverlayType.PineForest), 0, 0)
                 gTile.Dispose()
-                mTileCurrentTextures(Map.terrainType.HillsPineForest) = _
+                mTileCurrentTextures(Map.terrainTypePlus.PineForestOnTundra) = _
                     New TextureBrush(imapBase)
 
             Else
-                mTileCurrentTextures(Map.terrainType.GrasslandPineForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
-                mTileCurrentTextures(Map.terrainType.TundraPineForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
-                mTileCurrentTextures(Map.terrainType.HillsPineForest) = _
-                    New TextureBrush(mTileColorBitmaps(Map.terrainType.GrasslandForest))
+                mTileCurrentTextures(Map.terrainTypePlus.PineForest) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
+                mTileCurrentTextures(Map.terrainTypePlus.PineForestOnPlains) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
+                mTileCurrentTextures(Map.terrainTypePlus.PineForestOnTundra) = _
+                    New TextureBrush(mTileColorBitmaps(Map.terrainTypePlus.Forest))
             End If
 
         End With

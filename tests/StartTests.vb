@@ -1,0 +1,52 @@
+''' <summary>
+''' Job 1 (start) and job 19 (help).
+''' </summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub TheMainWindowLoadsWithTheGameFolderAndItsGraphics()
+        UI.Run(Sub()
+                   Dim main As FMapMakerMain = UI.StartProgram()
+                   Assert.True(main.Visible)
+                   Assert.Equal(UI.StubRoot, Globals.Options.RootCiv3Path)
+                   Assert.NotNull(sharedGFX.getGridGfx())
+                   Assert.NotNull(sharedGFX.getCurrentTileGfx(Map.terrainTypePlus.PineForestOnTundra))
+                   ' the mouse map's corners
+                   Assert.Equal(Color.Red.ToArgb(), sharedGFX.getPixelColorInMousemap(0, 0).ToArgb())
+                   Assert.Equal(Color.Blue.ToArgb(), sharedGFX.getPixelColorInMousemap(31, 15).ToArgb())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWrittenAreReadBack()
+        UI.Run(Sub()
+                   UI.StartProgram()
+                   Globals.Options.ShowContDesc = True
+                   Globals.Options.AddFilePath(UI.Sample("bic"))
+                   Globals.Options.PrefsMiniMap.Location = New Point(12, 34)
+                   Globals.WriteOptionsXML()
+                   Globals.Options.ShowContDesc = False
+                   Globals.ReadOptionsXML()
+                   Assert.True(Globals.Options.ShowContDesc)
+                   Assert.Equal("sample.bic", Path.GetFileName(Globals.Options.msPrevFilePathList(0)))
+                   Assert.Equal(New Point(12, 34), Globals.Options.PrefsMiniMap.Location)
+                   Assert.Equal(UI.StubRoot, Globals.Options.RootCiv3Path)
+                   Globals.Options.ShowContDesc = False
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsTheReadme()
+        UI.Run(Sub()
+                   Dim main As FMapMakerMain = UI.StartProgram()
+                   Dim shown As String = Nothing
+                   UI.WhileModal(Sub(f)
+                                     shown = f.Controls.Find("TextReadMe", True)(0).Text
+                                     f.DialogResult = DialogResult.OK
+                                 End Sub,
+                                 Sub() CType(UI.FieldOf(main, "MenuItemHelp"), MenuItem).PerformClick())
+                   Assert.Contains("map editor", shown)
+               End Sub)
+    End Sub
+
+End Class
