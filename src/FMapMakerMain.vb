@@ -94,7 +94,8 @@ Partial Public Class FMapMakerMain
                 "Initialisation Error", _
                 MessageBoxButtons.OK, _
                 MessageBoxIcon.Exclamation)
-            Me.Close()
+            ' Closed once the message loop runs: Mono's Application.Run fails on a form closed in Load.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End If
 
     End Sub

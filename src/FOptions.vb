@@ -102,7 +102,8 @@ Public Class FOptions
             AddHandler newLabel.MouseDown, AddressOf LabelColor_MouseDown
 
             newNameLabel = New System.Windows.Forms.Label
-            newNameLabel.Size = New Drawing.Size(102, 12)
+            ' Mono draws no text in a label lower than a line of its font (13 px).
+            newNameLabel.Size = New Drawing.Size(102, 14)
             newNameLabel.Location = New Drawing.Point(48, iCount * 16 + 8)
             newNameLabel.BackColor = newLabel.BackColor
             newNameLabel.ForeColor = Globals.Options.GraphTextColor(iCount)

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The splash shown while the program starts. Its timer only ticks once the main window's message
-''' loop runs, and then closes it.
+''' loop runs, and then closes it; it keeps ticking, as Mono ignores a close while a dialog (the
+''' first start's folder dialog) disables the other windows.
 ''' </summary>
 Public Class FSplashLoad
 
@@ -12,7 +13,6 @@ Public Class FSplashLoad
     End Sub
 
     Private Sub TimerClose_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerClose.Tick
-        TimerClose.Stop()
         Me.Close()
     End Sub
 
