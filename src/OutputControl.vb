@@ -39,10 +39,12 @@ Public Class OutputControl
         End Get
         Set(ByVal Value As Integer)
             ' Values outside 1 to 10000 are ignored, but the buffer is still resized to the
-            ' current maximum, so a rejected first value still allocates the default 40 slots.
+            ' current maximum, so a rejected first value still allocates the default 40 slots. A
+            ' smaller maximum drops the oldest messages past it.
             If Value > 0 And Value <= 10000 Then
                 mlMaxNoMessages = Value
             End If
+            If mlCurrentNoMessages > mlMaxNoMessages Then mlCurrentNoMessages = mlMaxNoMessages
 
             ReDim Preserve Me.msMessages(mlMaxNoMessages - 1)
         End Set
