@@ -61,13 +61,17 @@ Public Class EditorState
     End Sub
 
     ''' <summary>
-    ''' Pushes this editor's tool (none while pasting), brush size and grid buttons.
+    ''' Pushes this editor's tool, brush size and grid buttons. While pasting the tool buttons stay
+    ''' as they are, so the paste ends in the pushed tool; Mono raises MdiChildActivate on every
+    ''' click on the editor.
     ''' </summary>
     Public Sub setToolBar2State(ByVal tbar As ToolBar)
         Dim i As Integer
-        For i = 0 To ToolButtonIndexes.Length - 1
-            tbar.Buttons(ToolButtonIndexes(i)).Pushed = (i = CurrentTool)
-        Next
+        If CurrentTool <> ToolState.HoverSelection Then
+            For i = 0 To ToolButtonIndexes.Length - 1
+                tbar.Buttons(ToolButtonIndexes(i)).Pushed = (i = CurrentTool)
+            Next
+        End If
         For i = FMapMakerMain.menuBrush1Index To FMapMakerMain.menuBrush4Index
             tbar.Buttons(i).Pushed = (i - FMapMakerMain.menuBrush1Index = BrushSize)
         Next

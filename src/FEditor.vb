@@ -308,9 +308,8 @@ Public Class FEditor
     Private Sub FEditor_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         Dim atX, atY As Integer
         ' Activating first raises Activated, which points the property pages and mini-map at this
-        ' editor before the click is handled. Only an inactive editor is activated: Mono raises
-        ' MdiChildActivate again for the active one, which releases the tool buttons while pasting.
-        If MdiParent.ActiveMdiChild IsNot Me Then Me.Activate()
+        ' editor before the click is handled.
+        Me.Activate()
 
         tileXYfromScreenXY(e.X, e.Y, atX, atY)
         If Not ownerMap.IsTileXYvalid(atX, atY) Then Exit Sub
