@@ -341,6 +341,7 @@ Public Class JobsTests
                    Dim dlg As New FOptions()
                    dlg.Show()
                    CType(dlg.Controls.Find("showContDesc", True)(0), CheckBox).Checked = True
+                   CType(dlg.Controls.Find("cordStyleInternal", True)(0), RadioButton).Checked = True
                    CType(dlg.Controls.Find("overlayGfx", True)(0), CheckBox).Checked = False
                    CType(dlg.Controls.Find("debugLevel2", True)(0), RadioButton).Checked = True
                    CType(dlg.Controls.Find("MaxMessagesPicker", True)(0), NumericUpDown).Value = 3
@@ -351,6 +352,9 @@ Public Class JobsTests
                    Dim p As Point = UI.TileCentre(editor, 6, 6)
                    UI.MouseMove(editor, p.X, p.Y)
                    Assert.Contains("(Cont ID: 1)", StatusText(4))
+                   Globals.MapPropertyPage.showPropertyPage(editor.Map)
+                   Assert.Equal("20 x 20", Globals.MapPropertyPage.Controls.Find("LabelSize", True)(0).Text)
+                   Globals.MapPropertyPage.Close()
                    For i As Integer = 1 To 5
                        Globals.Output.AddMessage("test", "message " & i)
                    Next
@@ -359,6 +363,7 @@ Public Class JobsTests
                    Assert.Equal("", OutputText())
 
                    CType(dlg.Controls.Find("showContDesc", True)(0), CheckBox).Checked = False
+                   CType(dlg.Controls.Find("cordStyleNormal", True)(0), RadioButton).Checked = True
                    CType(dlg.Controls.Find("overlayGfx", True)(0), CheckBox).Checked = True
                    CType(dlg.Controls.Find("debugLevel4", True)(0), RadioButton).Checked = True
                    CType(dlg.Controls.Find("MaxMessagesPicker", True)(0), NumericUpDown).Value = 40

@@ -18,6 +18,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheSwitchSetsTheLogLevelOfDebugLog()
+        Dim dir As String = Path.GetDirectoryName(UI.TempFile("run"))
+        Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FenreTor.exe") & """ /2")
+        start.WorkingDirectory = dir
+        start.UseShellExecute = False
+        Dim log As String = Path.Combine(dir, "debugLog.txt")
+        IO.File.Delete(log)
+        Using program As Process = Process.Start(start)
+            Dim waited As Integer = 0
+            Do Until waited > 30000 OrElse (IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains("Starting Main"))
+                Threading.Thread.Sleep(200)
+                waited += 200
+            Loop
+            program.Kill()
+        End Using
+        Assert.Contains("DebugLogLevel=Warning", IO.File.ReadAllText(log))
+    End Sub
+
+    <Fact>
     Public Sub SettingsWrittenAreReadBack()
         UI.Run(Sub()
                    UI.StartProgram()
