@@ -48,7 +48,7 @@ Public Class sharedGFX
     ''' </summary>
     Private Shared mTileColorBitmaps(13) As Bitmap 'BmapTileDesert, Plains, etc
     ''' <summary>
-    ''' Indexed by Map.terrainType and filled only by changeCurrentTerrainGfx.
+    ''' Indexed by Map.terrainTypePlus and filled only by changeCurrentTerrainGfx.
     ''' </summary>
     Private Shared mTileCurrentTextures(20) As TextureBrush
     Private Shared mIcons(2) As Icon
@@ -640,7 +640,7 @@ Public Class sharedGFX
     ' Get the graphics for the choice of terrain.
     Public Shared Function getCurrentTileGfx(ByVal terraintype As Integer) As TextureBrush
 
-        ' terraintype must be a Map.terrainType value within 0 to 20.
+        ' terraintype must be a Map.terrainTypePlus value within 0 to 20.
         Return mTileCurrentTextures(terraintype)
     End Function
 
