@@ -70,7 +70,7 @@ Public Class FPropertyPageTile
 		Globals.MapMakerMain.MenuItemTileProperties.Checked = True
 
 		' push the menu item button, turn checkbox on
-		currentEditor.ContextMenuEdit.MenuItems(5).Checked = True
+		currentEditor.ContextMenuEdit.MenuItems(8).Checked = True
 		' Tile Properties
 
 		msTitleText = "Tile Properties [" & lTileNo & "]"

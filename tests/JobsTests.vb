@@ -247,10 +247,13 @@ Public Class JobsTests
                    Application.DoEvents()
                    Assert.False(editor.Map(tileNo).StartLoc)
 
-                   ' OK keeps the change
-                   ClickMenu("MenuItemTileProperties")
+                   ' OK keeps the change; the page opened from the editor's right-click menu
+                   UI.Click(editor, p.X, p.Y, MouseButtons.Right)
+                   Dim menu As ContextMenu = FieldOf(editor, "ContextMenuEdit")
+                   menu.MenuItems(8).PerformClick()
                    page = Globals.TilePropertyPage
-                   page.showPropertyPage(editor, tileNo)
+                   Assert.True(menu.MenuItems(8).Checked)
+                   Assert.False(menu.MenuItems(5).Checked)
                    CType(page.Controls.Find("CheckStartLoc", True)(0), CheckBox).Checked = True
                    CType(page.Controls.Find("buttonOK", True)(0), Button).PerformClick()
                    Application.DoEvents()
