@@ -42,8 +42,14 @@ Public Class MapFileTests
         UI.Run(Sub()
                    Dim file As String = UI.TempFile("biq-as.bic")
                    IO.File.Copy(UI.Sample("biq"), file, True)
-                   Dim captions As String = UI.AnswerOK(Sub() UI.OpenEditor(file))
+                   IO.File.Delete(Path.ChangeExtension(file, "biq"))
+                   Dim editor As FEditor = Nothing
+                   Dim captions As String = UI.AnswerOK(Sub() editor = UI.OpenEditor(file))
                    Assert.Contains("BIQ format with incorrect file extension", captions)
+                   ' File > Save writes it under the mode's extension
+                   CType(FieldOf(Globals.MapMakerMain, "MenuItemSave"), MenuItem).PerformClick()
+                   Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(Path.ChangeExtension(file, "biq")))
+                   Assert.EndsWith("biq-as.biq", editor.Text)
                    UI.CloseEditors()
                End Sub)
     End Sub
