@@ -266,9 +266,8 @@ Public Class FNudgeMapDialog
         Me.resetMiniMap()
 
         'reset the values in the pan-boxes to zero
-        mlShiftXAxis = 0
-        mlShiftYAxis = 0
-        showNudge()
+        ShiftInX = 0
+        ShiftInY = 0
 
     End Sub
     Private Sub buttonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonOK.Click

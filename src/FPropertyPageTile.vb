@@ -186,6 +186,8 @@ Public Class FPropertyPageTile
 				Case DialogResult.No
 					restoreBackup()
 					updateTile()
+					mlTileBackupNo = ComboTileNo.SelectedIndex
+					mTileBackup = currentEditor.Map.Tile(mlTileBackupNo)
 
 				' Events are off while the old index is reselected, so this handler does not run
 				' again and prompt a second time.

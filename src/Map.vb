@@ -242,6 +242,7 @@ Public Class Map
             LoadData(FilePath)
         Else
             Trace.WriteLineIf(DebugSwitch.TraceError, "Map: Bix File Not Found!")
+            msFilePathName = FilePath
             MessageBox.Show("File: " & FilenameFromPath(FilePath) & " does not exist!", _
                 "*Map Constructor* Cannot find file at path;" & sNL & FilePath, _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -2190,7 +2191,7 @@ Public Class Map
         Dim lResID, lCount As Integer
 
         For lResID = 0 To mlNoOfResources - 1
-            If mResourcesArray(lResID).Type = goodsType Then
+            If mResourcesArray(lResID + 1).Type = goodsType Then
                 lRessList(lCount) = lResID
                 lCount += 1
             End If

@@ -66,6 +66,16 @@ Public Class JobsTests
                    Assert.Equal(UI.Sample("bic"), Main.ActiveEditorChild.Map.FilePathName)
                    Assert.EndsWith("sample.bic", list.MenuItems(0).Text)
                    UI.CloseEditors()
+
+                   ' a recent file that is gone is reported, and the program goes on
+                   Dim gone As String = UI.TempFile("gone.bic")
+                   File.Copy(UI.Sample("bic"), gone, True)
+                   UI.OpenEditor(gone)
+                   UI.CloseEditors()
+                   File.Delete(gone)
+                   Assert.Contains("Cannot find file", UI.AnswerOK(Sub() list.MenuItems(0).PerformClick()))
+                   Assert.Contains("gone.bic]  Load Aborted", OutputText())
+                   Assert.Null(Main.ActiveEditorChild)
                End Sub)
     End Sub
 
@@ -241,11 +251,19 @@ Public Class JobsTests
                    UI.Click(editor, p.X, p.Y)
                    Dim tileNo As Integer = editor.Map.GetTileNo(6, 8)
                    Assert.Equal(tileNo, CType(page.Controls.Find("ComboTileNo", True)(0), ComboBox).SelectedIndex)
-                   CType(page.Controls.Find("CheckStartLoc", True)(0), CheckBox).Checked = True
+                   Dim startLoc As CheckBox = page.Controls.Find("CheckStartLoc", True)(0)
+                   startLoc.Checked = True
                    Assert.True(editor.Map(tileNo).StartLoc)
+
+                   ' "No" to keeping the change restores the tile, and Cancel rolls back the next one
+                   Dim combo As ComboBox = page.Controls.Find("ComboTileNo", True)(0)
+                   UI.WhileModal(Sub(f) f.DialogResult = DialogResult.No, Sub() combo.SelectedIndex = tileNo + 1)
+                   Assert.False(editor.Map(tileNo).StartLoc)
+                   startLoc.Checked = True
+                   Assert.True(editor.Map(tileNo + 1).StartLoc)
                    CType(page.Controls.Find("ButtonCancel", True)(0), Button).PerformClick()
                    Application.DoEvents()
-                   Assert.False(editor.Map(tileNo).StartLoc)
+                   Assert.False(editor.Map(tileNo + 1).StartLoc)
 
                    ' OK keeps the change; the page opened from the editor's right-click menu
                    UI.Click(editor, p.X, p.Y, MouseButtons.Right)
@@ -294,6 +312,10 @@ Public Class JobsTests
                    CType(dlg.Controls.Find("ButtonNudgeRight", True)(0), Button).PerformClick()
                    CType(dlg.Controls.Find("ButtonNudgeDown", True)(0), Button).PerformClick()
                    dlg.Refresh()
+                   ' Apply nudges and sets the boxes back to 0, so OK nudges no further
+                   CType(dlg.Controls.Find("ButtonApply", True)(0), Button).PerformClick()
+                   Assert.Equal(0D, CType(dlg.Controls.Find("newShiftInX", True)(0), NumericUpDown).Value)
+                   Assert.Equal(0D, CType(dlg.Controls.Find("newShiftInY", True)(0), NumericUpDown).Value)
                    CType(dlg.Controls.Find("buttonOK", True)(0), Button).PerformClick()
                    dlg.Dispose()
                    Assert.True(editor.Map(11, 12).StartLoc)
@@ -311,6 +333,9 @@ Public Class JobsTests
                    Dim analyser As FAnalyse = Main.MdiChildren.OfType(Of FAnalyse).Single()
                    Dim table As ListView = analyser.Controls.Find("ListViewAnalysis", True)(0)
                    Assert.Equal(3, table.Items.Count)
+                   ' the sample's strategic resources are its first eight
+                   Dim strats As CheckedListBox = analyser.Controls.Find("dropDownStrats", True)(0)
+                   Assert.Equal(Enumerable.Range(0, 8).Select(Function(i) "Good" & i), strats.Items.Cast(Of String)())
                    Dim land As Integer = editor.Map.TileArray.Count(Function(t) t.IsLand)
                    Assert.Equal((400 - land).ToString, table.Items(1).SubItems(2).Text)
                    Assert.Equal(land.ToString, table.Items(2).SubItems(2).Text)
