@@ -144,6 +144,7 @@ Partial Class FMiniMap
         'FMiniMap
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScale = False
         Me.ClientSize = New System.Drawing.Size(184, 125)
         Me.Controls.Add(Me.ButtonRefresh)
         Me.Controls.Add(Me.ToolBarMiniMap)

@@ -170,8 +170,9 @@ Public Class FMiniMap
         End Select
     End Sub
     Private Sub zoomIn()
-        ' MinimumSize stops the window shrinking below the floor set in createMiniMap.
-        Height -= 50
+        ' Mono doesn't hold MinimumSize when Height is set in code, so the floor set in
+        ' createMiniMap is kept here.
+        Height = Math.Max(Height - 50, MinimumSize.Height)
         ResizeMiniMap()
         PictureBoxMiniMap.Invalidate()
     End Sub

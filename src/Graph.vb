@@ -78,11 +78,6 @@ Public Class Graph
             End If
 
             Dim columns(mlNumCols - 1) As Rectangle
-            If fVertText Then
-                textFormat.FormatFlags = StringFormatFlags.DirectionVertical
-            Else
-                textFormat.FormatFlags = CType(0, StringFormatFlags)
-            End If
 
             Dim col, x, spcItm As Integer
             For spcItm = 0 To mlNoConts - 1
@@ -110,7 +105,17 @@ Public Class Graph
             ' Draw Strings last so we don't have to redraw each line
             For col = 0 To mlNumCols - 1
                 x = leftMargin + (col * (nColWidth + 4))
-                g.DrawString(msColNames(col), Me.textFont, Me.textBrush, x + 2, 10, Me.textFormat)
+                If fVertText Then
+                    ' libgdiplus draws nothing with StringFormatFlags.DirectionVertical, so the
+                    ' label is turned a quarter clockwise, its column starting at x + 2.
+                    Dim state As Drawing2D.GraphicsState = g.Save()
+                    g.TranslateTransform(x + 2 + textFont.Height, 10)
+                    g.RotateTransform(90)
+                    g.DrawString(msColNames(col), Me.textFont, Me.textBrush, 0, 0)
+                    g.Restore(state)
+                Else
+                    g.DrawString(msColNames(col), Me.textFont, Me.textBrush, x + 2, 10, Me.textFormat)
+                End If
                 If fShowLines Then g.DrawLine(Me.linePen, x - 2, 0, x - 2, PicBoxHeight)
             Next
         End If

@@ -206,6 +206,17 @@ Public Class JobsTests
                    Dim tools As ToolBar = FieldOf(mini, "ToolBarMiniMap")
                    CallMember(mini, "ToolBarMiniMap_ButtonClick", tools, New ToolBarButtonClickEventArgs(tools.Buttons(FMiniMap.menuDisplayZoomout)))
                    Assert.Equal(height + 50, mini.Height)
+                   ' the whole map shows, and the view reaches its east edge
+                   Assert.Equal(mini.ClientSize.Width, picture.Width)
+                   UI.Click(picture, mini.ClientSize.Width - 1, picture.Height \ 2)
+                   Dim east As Integer = h.Value
+                   UI.Click(picture, picture.Width, picture.Height \ 2)
+                   Assert.Equal(east, h.Value)
+                   ' zooming in stops at the window's floor
+                   For i As Integer = 1 To 20
+                       CallMember(mini, "ToolBarMiniMap_ButtonClick", tools, New ToolBarButtonClickEventArgs(tools.Buttons(FMiniMap.menuDisplayZoomIn)))
+                   Next
+                   Assert.Equal(mini.MinimumSize.Height, mini.Height)
 
                    ' with refresh off a change waits for the refresh button
                    mini.ToggleRefresh(False)
@@ -339,6 +350,11 @@ Public Class JobsTests
                    Dim land As Integer = editor.Map.TileArray.Count(Function(t) t.IsLand)
                    Assert.Equal((400 - land).ToString, table.Items(1).SubItems(2).Text)
                    Assert.Equal(land.ToString, table.Items(2).SubItems(2).Text)
+                   ' the first column's label runs down from its top
+                   Dim graph As PictureBox = analyser.Controls.Find("PictureGraph", True)(0)
+                   Dim shot As New Bitmap(graph.Width, graph.Height)
+                   graph.DrawToBitmap(shot, New Rectangle(Point.Empty, graph.Size))
+                   Assert.True(Enumerable.Range(26, 10).Any(Function(y) Enumerable.Range(30, 16).Any(Function(x) shot.GetPixel(x, y).R < 80)))
 
                    ' map edits are followed
                    Dim hills As Integer = CInt(table.Items(0).SubItems(4 + Map.terrainType.Hills).Text)
