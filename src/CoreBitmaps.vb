@@ -135,8 +135,8 @@ Public Class CoreBitmaps
                 bmpToUse = New Bitmap(32, 32, Imaging.PixelFormat.Format32bppArgb)
                 grTemp = Graphics.FromImage(bmpToUse)
                 grTemp.Clear(Color.Black)
-                ' Each 50x50 source cell is scaled to 32x32 and drawn starting 8 px from the left.
-                grTemp.DrawImage(bmpTempFile, New Rectangle(8, 0, 32, 32), SrcRectResources(i), GraphicsUnit.Pixel)
+                ' Each 50x50 source cell is scaled to fill the 32x32 bitmap.
+                grTemp.DrawImage(bmpTempFile, New Rectangle(0, 0, 32, 32), SrcRectResources(i), GraphicsUnit.Pixel)
                 grTemp.Dispose()
                 ' The background was cleared to black, so any pure black pixel in the art also
                 ' becomes transparent.

@@ -392,6 +392,7 @@ Public Class FAnalyse
             .Name = "ListViewAnalysis"
         End With
         PanelBottom.Controls.Clear()
+        If Me.mListView IsNot Nothing Then Me.mListView.Dispose()
 
         PanelBottom.Controls.Add(mListView)
 
@@ -446,34 +447,33 @@ Public Class FAnalyse
         Next
 
         'show or hide resource/bonus columns
+        ' lcol stays at the first resource column, and each entry's column is found by its
+        ' resource index, as the columns are laid out in resource order.
         For iCount = 0 To dropDownStrats.Items.Count - 1
             If CheckStrats.Checked And dropDownStrats.GetItemChecked(iCount) Then
                 mlNumCols += 1
-                mListView.Columns(lcol).Width = mlColWidths(lcol)
+                mListView.Columns(lcol + mlStrategicRes(iCount)).Width = mlColWidths(lcol + mlStrategicRes(iCount))
             Else
-                mListView.Columns(lcol).Width = 0
+                mListView.Columns(lcol + mlStrategicRes(iCount)).Width = 0
             End If
-            lcol += 1
         Next
 
         For iCount = 0 To dropDownLuxes.Items.Count - 1
             If CheckLuxes.Checked And dropDownLuxes.GetItemChecked(iCount) Then
                 mlNumCols += 1
-                mListView.Columns(lcol).Width = mlColWidths(lcol)
+                mListView.Columns(lcol + mlLuxuryRes(iCount)).Width = mlColWidths(lcol + mlLuxuryRes(iCount))
             Else
-                mListView.Columns(lcol).Width = 0
+                mListView.Columns(lcol + mlLuxuryRes(iCount)).Width = 0
             End If
-            lcol += 1
         Next
 
         For iCount = 0 To dropDownBonuses.Items.Count - 1
             If CheckBonuses.Checked And dropDownBonuses.GetItemChecked(iCount) Then
                 mlNumCols += 1
-                mListView.Columns(lcol).Width = mlColWidths(lcol)
+                mListView.Columns(lcol + mlBonusRes(iCount)).Width = mlColWidths(lcol + mlBonusRes(iCount))
             Else
-                mListView.Columns(lcol).Width = 0
+                mListView.Columns(lcol + mlBonusRes(iCount)).Width = 0
             End If
-            lcol += 1
         Next
 
         getGraphInfo()
@@ -742,12 +742,12 @@ Public Class FAnalyse
     End Sub
 
     ''' <summary>
-    ''' ItemCheck is raised before the item's checked state changes, so GetItemChecked inside
-    ''' DoColumnChecks still reports the state from before this click.
+    ''' ItemCheck is raised before the item's checked state changes, so DoColumnChecks is posted
+    ''' to run once the change is made.
     ''' </summary>
     Private Sub dropdownResources_ItemCheck(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles dropDownGeneral.ItemCheck, dropDownTerrain.ItemCheck, dropDownStrats.ItemCheck, dropDownLuxes.ItemCheck, dropDownBonuses.ItemCheck
         If Not mfUpdating Then
-            DoColumnChecks()
+            BeginInvoke(New MethodInvoker(AddressOf DoColumnChecks))
         End If
     End Sub
 
@@ -797,8 +797,10 @@ Public Class FAnalyse
             .Location = mPrefs.Location
         End With
 
-        ' mGraph is disposed here, so no graph drawing can follow the closing of the form.
+        ' mGraph is disposed here, so no graph drawing can follow the closing of the form, and
+        ' map changes no longer reach it.
         mGraph.dispose()
+        RemoveHandler currentEditor.MapDataChanged, AddressOf currentEditor_MapDataChanged
     End Sub
 
 

@@ -265,7 +265,7 @@ Public Class FEditor
             Handles MyBase.Paint
         If ownerMap.IsLoaded Then
             ' Drawing is clipped to the display rectangle so it never paints over the scroll bars.
-            e.Graphics.Clip = New Region(mScreenDisplayRect)
+            e.Graphics.SetClip(mScreenDisplayRect)
             drawScreen(e.Graphics, mSelectedArea.IsAreaSelected, mState.GridToggle)
 
             If mState.CurrentTool = EditorState.ToolState.HoverSelection Then
@@ -383,7 +383,7 @@ Public Class FEditor
                     ContextMenuEdit.MenuItems(4).Enabled = False
                     ContextMenuEdit.MenuItems(6).Enabled = True
                     If mSelectedArea.IsAreaSelected Then
-                        ContextMenuEdit.MenuItems(5).Enabled = False
+                        ContextMenuEdit.MenuItems(5).Enabled = True
                     Else
                         ContextMenuEdit.MenuItems(5).Enabled = False
                     End If

@@ -65,11 +65,15 @@ Public Class FHeatDialog
 		' A 24-bit bitmap has no alpha channel, so this overlay covers the screen bitmap
 		' completely when shown. The blend is made by drawing the heat colours over a minimap copy
 		' inside drawHeatMap.
+		If mBmapHeatMap IsNot Nothing Then mBmapHeatMap.Dispose()
 		mBmapHeatMap = New Bitmap(mScreenDisplayRect.Width, mScreenDisplayRect.Height, PixelFormat.Format24bppRgb)
 		Dim g As Graphics = Graphics.FromImage(mBmapHeatMap)
-		g.DrawImage(drawHeatMap(drawMiniMap(ownerMap, Drawing2D.SmoothingMode.None, Nothing), currentEditor.Map, mHeatMap, MapMakerMain.ProgressBarLoad), _
-			New Rectangle(0, 0, mScreenDisplayRect.Width, mScreenDisplayRect.Height))
+		Dim bmapMiniMap As Bitmap = drawMiniMap(ownerMap, Drawing2D.SmoothingMode.None, Nothing)
+		Dim bmapHeat As Bitmap = drawHeatMap(bmapMiniMap, currentEditor.Map, mHeatMap, MapMakerMain.ProgressBarLoad)
+		g.DrawImage(bmapHeat, New Rectangle(0, 0, mScreenDisplayRect.Width, mScreenDisplayRect.Height))
 		g.Dispose()
+		bmapHeat.Dispose()
+		bmapMiniMap.Dispose()
 	End Sub
 
 	Private Sub FHeatMap_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
@@ -103,7 +107,9 @@ Public Class FHeatDialog
 
 		If fUseProgressBar Then
 			With lRedrawProgressBar
-				.Maximum = mh
+				' One step per column.
+				.Maximum = mw
+				.Step = 1
 				.Value = 0
 				.Visible = True
 			End With
@@ -197,6 +203,8 @@ Public Class FHeatDialog
 	End Sub
 
 	Private Sub AlphaTrack_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AlphaTrack.ValueChanged
+		' ValueChanged comes before Scroll, so the new transparency is stored here for the redraw.
+		If Not mfLoading Then mHeatMap.Transparecy = AlphaTrack.Value
 		RefreshHeatMap()
 		Invalidate()
 	End Sub

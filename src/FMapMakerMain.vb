@@ -139,7 +139,7 @@ Partial Public Class FMapMakerMain
             MenuItemSaveAs.Enabled = True
             MenuItemNudger.Enabled = True
             MenuItemResizer.Enabled = True
-            MenuItemHeatMap.Enabled = False
+            MenuItemHeatMap.Enabled = True
 
             ' set Brush Type etc
             activeEditor.State.setToolBar2State(tbar)
@@ -286,14 +286,16 @@ Partial Public Class FMapMakerMain
                             ' Captured before writing so the message reports the old name followed
                             ' by the new one.
                             Dim sMapName As String = Editor.Map.Name
-                            Editor.Map.write2file(.FileName)
+                            If Editor.Map.write2file(.FileName) Then
+                                ' Update mapname etc.
+                                Editor.Text = Editor.Map.Name
 
-                            ' Update mapname etc.
-                            Editor.Text = Editor.Map.Name
-
-                            Globals.Options.AddFilePath(.FileName)
-                            updateFileMenuList()
-                            Output.AddMessage(sMapName, "Saved as " & Editor.Map.Name)
+                                Globals.Options.AddFilePath(.FileName)
+                                updateFileMenuList()
+                                Output.AddMessage(sMapName, "Saved as " & Editor.Map.Name)
+                            Else
+                                Output.AddMessage(sMapName, "Write Failed! - " & .FileName)
+                            End If
                         End If
 
                         .Dispose()

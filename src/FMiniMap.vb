@@ -68,6 +68,7 @@ Public Class FMiniMap
     End Function
 
     Private Sub createMiniMap()
+        If mBmapMiniMap IsNot Nothing Then mBmapMiniMap.Dispose()
         mBmapMiniMap = FormMapBase.drawMiniMapBig(currentEditor.Map, Drawing2D.SmoothingMode.None,
             Globals.MapMakerMain.ProgressBarLoad)
         ' The height floor leaves 100 pixels of picture plus 52 for the rest of the window, e.g.
@@ -95,6 +96,7 @@ Public Class FMiniMap
             End If
             If Not .PrefsMiniMap.Size.Equals(New Size(0, 0)) Then Size = .PrefsMiniMap.Size
             tbutRefresh.Pushed = .UpdateMiniMap
+            ButtonRefresh.Visible = Not .UpdateMiniMap
         End With
     End Sub
 

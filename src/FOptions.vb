@@ -138,6 +138,7 @@ Public Class FOptions
             mColorNameLabels(lneedsColor).ForeColor = fColorText.Color
             ButtonApply.Enabled = True
         End If
+        fColorText.Dispose()
 
     End Sub
 
@@ -160,6 +161,7 @@ Public Class FOptions
             If lneedsColor = 0 Then PanelColors.BackColor = mColorLabels(0).BackColor
             ButtonApply.Enabled = True
         End If
+        fColorText.Dispose()
 
     End Sub
 

@@ -136,7 +136,6 @@ Public Class FPropertyPageTile
 			Else
 				LabelXYcord.Text = thisTile.FakeXCoOrd.ToString & ", " & thisTile.YCoOrd.ToString
 			End If
-			LabelXYcord.Text = thisTile.XCoOrd.ToString & ", " & thisTile.YCoOrd.ToString
 			LabelFakeXYcord.Text = thisTile.FakeXCoOrd.ToString & ", " & thisTile.YCoOrd.ToString
 			LabelTerrainSimple.Text = .TerrainBonusString(lTileNo)
 

@@ -248,19 +248,20 @@ Public Class FResizeDialog
             ' equals it. When shrinking, both ranges run from mlnewP to 0. Example: 100 to 96
             ' gives -4, and top -2 leaves bottom -2.
             mlnewP = mlNewHeight - mlCurrentHeight
+            ' Both ranges are widened before either is narrowed. NumericUpDown clamps a value
+            ' into its new range and its handler sets the other box to mlnewP minus it, which
+            ' then lies inside that box's widened range.
             If mlnewP < 0 Then
                 newTop.Minimum = mlnewP
-                newTop.Maximum = 0
                 newBottom.Minimum = mlnewP
+                newTop.Maximum = 0
                 newBottom.Maximum = 0
-                ' NumericUpDown clamps newTop.Value into its new range, so mlnewP minus it stays
-                ' inside the bottom range.
                 newBottom.Value = mlnewP - newTop.Value
             Else
-                newTop.Minimum = 0
                 newTop.Maximum = mlnewP
-                newBottom.Minimum = 0
                 newBottom.Maximum = mlnewP
+                newTop.Minimum = 0
+                newBottom.Minimum = 0
                 newBottom.Value = mlnewP - newTop.Value
             End If
         End If
@@ -291,17 +292,18 @@ Public Class FResizeDialog
             Dim mlnewP As Integer
 
             mlnewP = mlNewWidth - mlCurrentWidth
+            ' As for the height: both ranges are widened before either is narrowed.
             If mlnewP < 0 Then
                 newLeft.Minimum = mlnewP
-                newLeft.Maximum = 0
                 newRight.Minimum = mlnewP
+                newLeft.Maximum = 0
                 newRight.Maximum = 0
                 newRight.Value = mlnewP - newLeft.Value
             Else
-                newLeft.Minimum = 0
                 newLeft.Maximum = mlnewP
-                newRight.Minimum = 0
                 newRight.Maximum = mlnewP
+                newLeft.Minimum = 0
+                newRight.Minimum = 0
                 newRight.Value = mlnewP - newLeft.Value
             End If
         End If
@@ -505,10 +507,11 @@ Public Class FResizeDialog
             If newSX < ScreenLeft Then newSX = ScreenLeft Else If newSX > ScreenRight - oldDRect.Width Then newSX = ScreenRight - oldDRect.Width
             If newSY < ScreenTop Then newSY = ScreenTop Else If newSY > ScreenBottom - oldDRect.Height Then newSY = ScreenBottom - oldDRect.Height
             ' The dropped position is kept only if the whole image lies inside the display
-            ' rectangle. updateMap then rebuilds oldDRect from the offsets.
+            ' rectangle. It sets the left and top offsets, in the boxes' steps of 2, and
+            ' updateMap then rebuilds oldDRect from the offsets.
             If mScreenDisplayRect.Contains(New Rectangle(newSX, newSY, oldDRect.Width, oldDRect.Height)) Then
-                oldDRect.X = newSX
-                oldDRect.Y = newSY
+                newLeft.Value = CInt((newSX - ScreenLeft) * mlNewWidth / ScreenWidth / 2) * 2
+                newTop.Value = CInt((newSY - ScreenTop) * mlNewHeight / ScreenHeight / 2) * 2
             End If
             updateMap()
             Me.Invalidate()

@@ -120,9 +120,10 @@ Public Class FormMainMapBase
                     If (ResourceNo > -1) Then
                         srcTextureBrush = mCoreBitmaps.getResGfx(ownerMap.GetResource(ResourceNo).IconNo)
                         srcTextureBrush.ResetTransform()
-                        srcTextureBrush.TranslateTransform(imgDstRect.X - 8, imgDstRect.Y - 8)
-                        ' The area is 32x32, since Width is used for both sides.
-                        g.FillRectangle(srcTextureBrush, imgDstRect.X - 8, imgDstRect.Y - 8, imgDstRect.Width, imgDstRect.Width)
+                        srcTextureBrush.TranslateTransform(imgDstRect.X, imgDstRect.Y - 8)
+                        ' The area is 32x32, since Width is used for both sides: the tile's width,
+                        ' centred on it in height.
+                        g.FillRectangle(srcTextureBrush, imgDstRect.X, imgDstRect.Y - 8, imgDstRect.Width, imgDstRect.Width)
                     End If
                 End If
 
@@ -274,16 +275,20 @@ Public Class FormMainMapBase
         ' Only one of the buttons can be pushed at a time
         Select Case t
 
-            ' The three buttons act as one exclusive group. The clicked button is forced pushed,
-            ' so clicking it again never releases it. Other indices are ignored.
-            Case 0, 1, 2
+            ' The two definition buttons act as one exclusive group. The clicked button is forced
+            ' pushed, so clicking it again never releases it. Other indices are ignored.
+            Case 0, 1
 
                 Dim i As Integer
-                For i = 0 To 2
+                For i = 0 To 1
                     Me.ToolBarDisplay.Buttons.Item(i).Pushed = False
                 Next i
                 e.Button.Pushed = True
                 ' Repaints so the new display choice takes effect.
+                Me.Invalidate()
+
+                ' The grid button toggles on its own.
+            Case 2
                 Me.Invalidate()
 
         End Select

@@ -129,8 +129,10 @@ Public Class FormMapBase
         mDisplayMode = currentMode
         Dim i As Integer
         Dim index As Integer = CType(mDisplayMode, Integer)
+        ' The buttons are ordered high, low, grid, so the first two swap against the enum.
+        Dim buttonIndex As Integer = If(index = 2, 2, 1 - index)
         For i = 0 To 2
-            If i = index Then
+            If i = buttonIndex Then
                 ToolBarDisplay.Buttons.Item(i).Pushed = True
             Else
                 ToolBarDisplay.Buttons.Item(i).Pushed = False
@@ -138,6 +140,7 @@ Public Class FormMapBase
         Next
 
         If Not currentBitMap Is Nothing Then
+            If mBmapMiniMap(index) IsNot Nothing Then mBmapMiniMap(index).Dispose()
             If ResizeMode = FormMapBase.ScreenResizeMode.FixedScreenKeepRatio Or _
             ResizeMode = FormMapBase.ScreenResizeMode.FixedScreenKeepRatioResizeBounds Then
                 ' In the fixed modes the cache is scaled to exactly the display rectangle, so
@@ -176,6 +179,7 @@ Public Class FormMapBase
     Public Function resetMiniMap() As Boolean
         Dim i As Integer
         For i = 0 To 2
+            If mBmapMiniMap(i) IsNot Nothing Then mBmapMiniMap(i).Dispose()
             mBmapMiniMap(i) = Nothing
         Next
         Return redrawMiniMap()
@@ -232,7 +236,9 @@ Public Class FormMapBase
         Dim mSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
         If mSetRedrawProgressBar Then
             With lRedrawProgressBar
-                .Maximum = lHeight
+                ' One step per column.
+                .Maximum = lWidth
+                .Step = 1
                 .Value = 0
                 .Visible = True
             End With
@@ -284,7 +290,9 @@ Public Class FormMapBase
         Dim mSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
         If mSetRedrawProgressBar Then
             With lRedrawProgressBar
-                .Maximum = lHeight
+                ' One step per column.
+                .Maximum = lWidth
+                .Step = 1
                 .Value = 0
                 .Visible = True
             End With

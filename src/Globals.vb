@@ -164,9 +164,9 @@ Public Class Globals
 
   Public Shared Sub ReadOptionsXML()
     ' Any failure while reading falls back to default colours instead of stopping startup.
+    Dim tr As IO.StreamReader = Nothing
     Try
       Dim filepath As String = myOptions.FilePath
-      Dim tr As IO.StreamReader
       If IO.File.Exists(filepath) Then
         Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(Options))
         tr = New IO.StreamReader(filepath)
@@ -181,7 +181,8 @@ Public Class Globals
       End If
     Catch ex As Exception
       ' If Deserialize throws, myOptions still holds the earlier object, and that object receives
-      ' the defaults.
+      ' the defaults. The file is let go, so the settings can be written to it later.
+      If tr IsNot Nothing Then tr.Close()
       MessageBox.Show("Error getting settings: " & sNL & ex.ToString & sDNL & "Default settings will be created", "IO Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
       myOptions.createDefaultSettings()
       Trace.WriteLine("Exception reading settings: " & ex.ToString & ", default settings created.")

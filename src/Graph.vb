@@ -128,6 +128,7 @@ Public Class Graph
     ' Make our brushs
     Dim i As Integer
     For i = 0 To 15
+      If mBrushes(i) IsNot Nothing Then mBrushes(i).Dispose()
       mBrushes(i) = New SolidBrush(Globals.Options.GraphColumnColor(i + 1))
     Next
   End Sub
@@ -146,7 +147,7 @@ Public Class Graph
       Me.textFormat.Dispose()
       Me.linePen.Dispose()
       For i As Integer = 0 To 15
-        Me.mBrushes(i).Dispose()
+        If Me.mBrushes(i) IsNot Nothing Then Me.mBrushes(i).Dispose()
       Next
     End If
   End Sub

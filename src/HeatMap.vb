@@ -48,9 +48,9 @@ Public Class HeatMap
         For lTileNo = 0 To mlNoTiles - 1
             x = lTileNo Mod lWidth
             y = lTileNo \ lWidth
-            ' Splits the rows into 20 bands, with heat rising downward. With height 100, row 0
-            ' gives level 0 and row 47 gives 9.4, which rounds to 9.
-            mTileArray(lTileNo) = New HeatTile(x, y, CType(y / (lHeight / 20), FenreTor.HeatMap.HeatLevel))
+            ' Splits the rows into 20 equal bands, with heat rising downward. With height 100,
+            ' row 0 gives level 0, row 47 gives 9 and row 99 gives 19.
+            mTileArray(lTileNo) = New HeatTile(x, y, CType(y * 20 \ lHeight, FenreTor.HeatMap.HeatLevel))
         Next
 
     End Sub

@@ -53,17 +53,17 @@ Public Class HeatTile
     End Property
 
     Public Overloads Function IncHeat(ByVal lStep As Integer) As HeatMap.HeatLevel
-        ' At level 19 the level is left unchanged.
+        ' The level stops at 19.
         If CType(mHeatLevel, Integer) < 19 Then
-            mHeatLevel = CType(mHeatLevel, Integer) + lStep
+            mHeatLevel = Math.Min(CType(mHeatLevel, Integer) + lStep, 19)
         End If
         IncHeat = mHeatLevel
     End Function
 
     Public Overloads Function DecHeat(ByVal lStep As Integer) As HeatMap.HeatLevel
-        ' At level 0 the level is left unchanged.
+        ' The level stops at 0.
         If CType(mHeatLevel, Integer) > 0 Then
-            mHeatLevel = CType(mHeatLevel, Integer) - lStep
+            mHeatLevel = Math.Max(CType(mHeatLevel, Integer) - lStep, 0)
         End If
         DecHeat = mHeatLevel
     End Function

@@ -948,6 +948,7 @@ Public Class Map
     Public Function ReplaceFileExt(ByVal sFilename As String) As String
         ' Replaces the Extension with the allowed one for the current mode
         Dim lExtPos As Integer = sFilename.LastIndexOf(".")
+        If lExtPos < 0 Then Return sFilename & "." & FileExtFromMode()
         Return sFilename.Substring(0, lExtPos + 1) & FileExtFromMode()
     End Function
 
@@ -957,10 +958,8 @@ Public Class Map
 
         Dim success As Boolean = False
 
-        Dim writer As BinaryWriter
-
-        Dim stream As New FileStream(sFilename, FileMode.Create)
-        writer = New BinaryWriter(stream)
+        Dim writer As BinaryWriter = Nothing
+        Dim stream As FileStream = Nothing
 
         Try
 
@@ -1038,7 +1037,10 @@ Public Class Map
 
             ' The bytes from the CONT tag to the end of the loaded file were copied in after
             ' the new tile data. This only lines up because CONT directly follows the TILE
-            ' records in the loaded file.
+            ' records in the loaded file. The file is opened, and emptied, only now that the
+            ' whole record is built.
+            stream = New FileStream(sFilename, FileMode.Create)
+            writer = New BinaryWriter(stream)
             writer.Write(reccord)
 
             ' The path is only updated after a successful write, so FileExt and the mode
@@ -1057,8 +1059,8 @@ Public Class Map
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             Trace.WriteLineIf(DebugSwitch.TraceError, "Error during write: " & sNL & e.ToString)
         Finally
-            writer.Close()
-            stream.Close()
+            If writer IsNot Nothing Then writer.Close()
+            If stream IsNot Nothing Then stream.Close()
         End Try
 
         Return success
@@ -1538,7 +1540,7 @@ Public Class Map
                                 ReDim Preserve mSeaCont(lSeaArraySize - 1)
                             End If
 
-                            mCont(lLastSeaCont) = New Continent(False)
+                            mSeaCont(lLastSeaCont) = New Continent(False)
                             lLastSeaCont += 1
 
                         End If
@@ -1692,7 +1694,12 @@ Public Class Map
     Public Function FlipSelectedTiles(ByVal selectedArea As Selection, ByVal direction As FlipDirection) As Boolean
 
         Dim flippedTiles() As Tile = FlipTiles(direction, GetTiles(selectedArea.SelectedTilesArray), selectedArea.SelectedAreaRect.Size)
-        Array.Copy(mTileArray, flippedTiles, mTileArray.Length)
+        ' The flipped tiles hold coordinates relative to the selected area's corner.
+        For Each flippedTile As Tile In flippedTiles
+            flippedTile.XCoOrd += selectedArea.SelectedAreaRect.X
+            flippedTile.YCoOrd += selectedArea.SelectedAreaRect.Y
+            mTileArray(GetTileNo(flippedTile.XCoOrd, flippedTile.YCoOrd)) = flippedTile
+        Next
 
         ' redraw surface and selected area
         RaiseEvent DataChanged(True)
@@ -1713,8 +1720,10 @@ Public Class Map
 
         Dim lretTileArray(lTileArray2flip.Length - 1) As Tile
 
-        For lTileYpos = 0 To (tileXYsize.Height \ 2) - 1
-            For lTileXpos = 0 To (tileXYsize.Width \ 2) - 1
+        ' Every tile is visited. A pair is written twice, from the same source tiles, so the
+        ' second visit changes nothing.
+        For lTileYpos = 0 To tileXYsize.Height
+            For lTileXpos = 0 To tileXYsize.Width
                 lNewTileXpos = lTileXpos
                 lNewTileYPos = lTileYpos
                 lOriginalTileNo = Map.GetTileNo(lTileXpos, lTileYpos, tileXYsize.Width + 1)
@@ -1824,9 +1833,9 @@ Public Class Map
                 lTileXPos = beginX + clipboardTileArray(lTileNo).XCoOrd + (lTileYPos And 1) * currentOddEvenOffset
             End If
 
-            ' Only the upper bounds are checked here. Tiles past the right or bottom edge are
-            ' left out, and lNewNoOfTiles counts only the tiles that were placed.
-            If lTileXPos < mlWidth And lTileYPos < mlHeight Then
+            ' Tiles past any edge of the map are left out, and lNewNoOfTiles counts only the
+            ' tiles that were placed.
+            If lTileXPos >= 0 And lTileYPos >= 0 And lTileXPos < mlWidth And lTileYPos < mlHeight Then
                 ' tile selection contains xcord:ycord from origin
                 TileNosInserted(lNewNoOfTiles) = Me.GetTileNo(lTileXPos, lTileYPos)
 

@@ -285,6 +285,9 @@ Public Class Selection
             ' Trims the spare capacity so Length equals the number of selected tiles.
             ReDim Preserve Me.mSelectedTilesCords(tileCi - 1)
             Me.IsAreaSelected = True
+        Else
+            ' No valid tile: the empty slots are dropped, so nothing counts as selected.
+            Me.mSelectedTilesCords = Nothing
         End If
 
         ' sort the selected area corners 

@@ -121,6 +121,8 @@ Public Structure Tile
     ''' </summary>
     Public Function getByteArrayForWrite(ByVal mode As Map.BICMode) As Byte()
         Dim bytes() As Byte = CType(mByteData.Clone, Byte())
+        ' A tile pasted from a .bic or .bix has the shorter record; a .biq takes the whole one.
+        If mode = Map.BICMode.BIQ AndAlso bytes.Length < RecordLengthBIQ Then ReDim Preserve bytes(RecordLengthBIQ - 1)
         Dim lTerrain As Integer = terrainToFile(mTerrainFill, mode) << 4 Or terrainToFile(mTerrainBase, mode)
 
         writeField(bytes, offResource, BitConverter.GetBytes(mlResource))

@@ -178,6 +178,9 @@ Public Class sharedGFX
                     sCiv3Path = fBrowse.SelectedPath & "\"
                 Else
                     Trace.WriteLineIf(Globals.DebugSwitch.TraceError, "User cancelled Browse for Civ3 Dialog")
+                    fBrowse.Dispose()
+                    Trace.Unindent()
+                    Trace.Unindent()
                     Return False
                 End If
             End If
@@ -370,6 +373,7 @@ Public Class sharedGFX
 
             bmapTerrainTile.MakeTransparent(Color.FromArgb(0, 0, 0))
             mTileColorBitmaps(iTerType) = New Bitmap(bmapTerrainTile)
+            bmapTerrainTile.Dispose()
         Next
 
         '----Create Overlays-----------------------------------------------------------------------
@@ -392,6 +396,7 @@ Public Class sharedGFX
 
             bmapTerrainTile.MakeTransparent(Color.Empty)
             mOverlayBitmaps(iTerType) = New Bitmap(bmapTerrainTile)
+            bmapTerrainTile.Dispose()
 
         Next
 
@@ -401,9 +406,11 @@ Public Class sharedGFX
         ' Row 9 (y=144), just below the nine overlays, holds the start-location graphic.
         gTile.DrawImage(bmapMapGfx1, 0, 0, New Rectangle(0, 144, 32, 16), GraphicsUnit.Pixel)
         gTile.Dispose()
+        bmapMapGfx1.Dispose()
 
         bmapTerrainTile.MakeTransparent(Color.Empty)
         mStartTexture = New TextureBrush(bmapTerrainTile)
+        bmapTerrainTile.Dispose()
 
         ' Reads mTileColorBitmaps and mOverlayBitmaps, so it must run after both are filled above.
         changeCurrentTerrainGfx()
@@ -420,6 +427,11 @@ Public Class sharedGFX
         Dim imapBase As Bitmap
         Dim ovlTmp As MapGfxOverlays
         Dim iTerType As Map.terrainType
+
+        ' The textures of an earlier call are let go before they are replaced.
+        For Each oldTexture As TextureBrush In mTileCurrentTextures
+            If oldTexture IsNot Nothing Then oldTexture.Dispose()
+        Next
 
         ' Only the plain colour types are set in this loop. All other types get their texture in
         ' the With block below.
@@ -689,7 +701,7 @@ Public Class sharedGFX
         If Not mBmapHoverTile Is Nothing Then mBmapHoverTile.Dispose()
         If Not mStartTexture Is Nothing Then mStartTexture.Dispose()
 
-        For i As Integer = 0 To 11
+        For i As Integer = 0 To 13
             If Not mTerrainBrushes(i) Is Nothing Then
                 mTerrainBrushes(i).Dispose()
             End If

@@ -92,9 +92,21 @@ Public Class JobsTests
                    Assert.Equal(5 * 8, editor.Selection.SelectedTilesArray.Length)
                    Assert.True(editor.Map(4, 5).Selected)
 
+                   ' a small box whose corners fall in rows that run backwards selects nothing
+                   Dim c As Point = UI.TileCentre(editor, 4, 4) + New Size(-14, 6)
+                   Dim d As Point = UI.TileCentre(editor, 4, 4) + New Size(0, 7)
+                   UI.Click(editor, c.X, c.Y, release:=False)
+                   UI.MouseMove(editor, d.X, d.Y, MouseButtons.Left)
+                   CallMember(editor, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, d.X, d.Y, 0))
+                   Assert.False(editor.Selection.IsAreaSelected)
+                   Assert.Null(editor.Selection.SelectedTilesArray)
+                   UI.Click(editor, a.X, a.Y, release:=False)
+                   UI.MouseMove(editor, b.X, b.Y, MouseButtons.Left)
+                   CallMember(editor, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, b.X, b.Y, 0))
+
                    ' Ctrl-click drops one tile and adds another
                    CallMember(editor, "OnKeyDown", New KeyEventArgs(Keys.ControlKey))
-                   Dim c As Point = UI.TileCentre(editor, 4, 5)
+                   c = UI.TileCentre(editor, 4, 5)
                    UI.Click(editor, c.X, c.Y)
                    c = UI.TileCentre(editor, 12, 12)
                    UI.Click(editor, c.X, c.Y)
@@ -166,6 +178,23 @@ Public Class JobsTests
                    CType(FieldOf(target, "ContextMenuEdit"), ContextMenu).MenuItems(3).PerformClick()
                    Assert.Equal(copied, target.Map(15, 2).TerrainFill)
                    Assert.Contains("2 Tiles Inserted at: 15, 2", OutputText())
+
+                   ' with an area selected it offers Paste Into Selection
+                   target.Selection.toggleSelectedTile(6, 5)
+                   target.Selection.toggleSelectedTile(6, 6)
+                   UI.Click(target, p.X, p.Y, MouseButtons.Right)
+                   Assert.True(CType(FieldOf(target, "ContextMenuEdit"), ContextMenu).MenuItems(5).Enabled)
+
+                   ' tiles from an odd row pasted on an even row at the left edge: the one that
+                   ' falls off the edge is left out
+                   ClickMenu("MenuItemCopy")
+                   Dim edgeTerrain As Map.terrainType = target.Map(19, 2).TerrainFill
+                   p = UI.TileCentre(target, 0, 2)
+                   UI.Click(target, p.X, p.Y, MouseButtons.Right)
+                   CType(FieldOf(target, "ContextMenuEdit"), ContextMenu).MenuItems(3).PerformClick()
+                   Assert.Contains("1 Tiles Inserted at: 0, 2", OutputText())
+                   Assert.Equal(19, target.Map(19, 2).XCoOrd)
+                   Assert.Equal(edgeTerrain, target.Map(19, 2).TerrainFill)
                    UI.CloseEditors()
                End Sub)
     End Sub
@@ -301,6 +330,15 @@ Public Class JobsTests
                    CType(dlg.Controls.Find("newHeight", True)(0), NumericUpDown).Value = 24
                    CType(dlg.Controls.Find("newLeft", True)(0), NumericUpDown).Value = 4
                    CType(dlg.Controls.Find("newTop", True)(0), NumericUpDown).Value = 2
+                   ' from growing to shrinking with the offsets set, and back
+                   CType(dlg.Controls.Find("newWidth", True)(0), NumericUpDown).Value = 32
+                   CType(dlg.Controls.Find("newHeight", True)(0), NumericUpDown).Value = 16
+                   Assert.Equal(-8D, CType(dlg.Controls.Find("newRight", True)(0), NumericUpDown).Value)
+                   Assert.Equal(-4D, CType(dlg.Controls.Find("newBottom", True)(0), NumericUpDown).Value)
+                   CType(dlg.Controls.Find("newWidth", True)(0), NumericUpDown).Value = 48
+                   CType(dlg.Controls.Find("newHeight", True)(0), NumericUpDown).Value = 24
+                   CType(dlg.Controls.Find("newLeft", True)(0), NumericUpDown).Value = 4
+                   CType(dlg.Controls.Find("newTop", True)(0), NumericUpDown).Value = 2
                    dlg.Refresh()
                    CType(dlg.Controls.Find("buttonOK", True)(0), Button).PerformClick()
                    dlg.Dispose()
@@ -356,16 +394,26 @@ Public Class JobsTests
                    graph.DrawToBitmap(shot, New Rectangle(Point.Empty, graph.Size))
                    Assert.True(Enumerable.Range(26, 10).Any(Function(y) Enumerable.Range(30, 16).Any(Function(x) shot.GetPixel(x, y).R < 80)))
 
-                   ' map edits are followed
+                   ' unchecking an entry hides its column
+                   strats.SetItemChecked(2, False)
+                   Application.DoEvents()
+                   Assert.Equal(0, table.Columns(5 + editor.Map.NoOfTerrains + 2).Width)
+
+                   ' map edits are followed, in a new table
                    Dim hills As Integer = CInt(table.Items(0).SubItems(4 + Map.terrainType.Hills).Text)
                    editor.changeTerrain(editor.Map.GetTileNo(0, 0), Map.terrainTypePlus.Hills)
+                   Assert.True(table.IsDisposed)
                    table = analyser.Controls.Find("ListViewAnalysis", True)(0)
                    Assert.Equal((hills + 1).ToString, table.Items(0).SubItems(4 + Map.terrainType.Hills).Text)
+
+                   ' once closed it follows them no more
+                   analyser.Close()
+                   editor.changeTerrain(editor.Map.GetTileNo(1, 1), Map.terrainTypePlus.Hills)
+                   Assert.Same(table, FieldOf(analyser, "mListView"))
 
                    ' of a selection
                    editor.Selection.toggleSelectedTile(6, 6)
                    editor.Selection.toggleSelectedTile(7, 7)
-                   analyser.Close()
                    ClickMenu("MenuItemAnalyser")
                    analyser = Main.MdiChildren.OfType(Of FAnalyse).Single()
                    CType(analyser.Controls.Find("toggleSelectionAnalysis", True)(0), RadioButton).Checked = True

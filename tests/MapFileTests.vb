@@ -50,6 +50,21 @@ Public Class MapFileTests
                    CType(FieldOf(Globals.MapMakerMain, "MenuItemSave"), MenuItem).PerformClick()
                    Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(Path.ChangeExtension(file, "biq")))
                    Assert.EndsWith("biq-as.biq", editor.Text)
+
+                   ' File > Save As where the file can't be written says so, and lists nothing
+                   Dim saveCaptions As List(Of String) = UI.WhileModal(
+                       Sub(f)
+                           If f.Text.StartsWith("Save ") Then
+                               f.Controls.OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".biq")).Text = "/proc/nowhere.biq"
+                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                           Else
+                               f.DialogResult = DialogResult.OK
+                           End If
+                       End Sub,
+                       Sub() CType(FieldOf(Globals.MapMakerMain, "MenuItemSaveAs"), MenuItem).PerformClick())
+                   Assert.Contains(saveCaptions, Function(c As String) c.StartsWith("Error writing to File"))
+                   Assert.Contains("Write Failed! - /proc/nowhere.biq", FieldOf(Globals.MapMakerMain, "TextBoxOutput").Text)
+                   Assert.DoesNotContain("/proc/nowhere.biq", Globals.Options.msPrevFilePathList)
                    UI.CloseEditors()
                End Sub)
     End Sub
@@ -147,6 +162,17 @@ Public Class MapFileTests
                    Assert.Equal(Map.terrainTypePlus.Grassland, bic.Map(8, 9).TerrainPlus)
                    Assert.Contains("Terrain changed from Marsh/Volcano on Tiles (8,9)", FieldOf(Globals.MapMakerMain, "TextBoxOutput").Text)
                    Assert.Equal(Map.terrainType.Marsh, biq.Map(4, 5).TerrainFill)
+
+                   ' the other way round: a tile of the .bic pasted into a .biq is saved with it
+                   Dim file As String = UI.TempFile("pasted.biq")
+                   IO.File.Copy(UI.Sample("biq"), file, True)
+                   bic.Selection.toggleSelectedTile(6, 6)
+                   CallMember(Globals.MapMakerMain, "handleMenuItems", FMapMakerMain.menuCopyIndex)
+                   UI.OpenEditor(file)
+                   Globals.MapMakerMain.DoPaste(FMapMakerMain.PasteActions.PasteHere)
+                   Assert.Equal("", UI.AnswerOK(Sub() CType(FieldOf(Globals.MapMakerMain, "MenuItemSave"), MenuItem).PerformClick()))
+                   Dim saved As New Map(file)
+                   Assert.Equal(bic.Map(6, 6).TerrainPlus, saved(8, 9).TerrainPlus)
                    UI.CloseEditors()
                End Sub)
     End Sub
