@@ -272,7 +272,7 @@ Public Class FormMainMapBase
 
         Dim t As Integer = Me.ToolBarDisplay.Buttons.IndexOf(e.Button)
 
-        ' Only one of the buttons can be pushed at a time
+        ' Only one of the two definition buttons can be pushed at a time
         Select Case t
 
             ' The two definition buttons act as one exclusive group. The clicked button is forced
@@ -287,7 +287,7 @@ Public Class FormMainMapBase
                 ' Repaints so the new display choice takes effect.
                 Me.Invalidate()
 
-                ' The grid button toggles on its own.
+            ' The grid button toggles on its own.
             Case 2
                 Me.Invalidate()
 
