@@ -638,7 +638,7 @@ Public Class FAnalyse
 
     Private Sub ButtonSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelectAll.Click, ButtonSelectLand.Click, ButtonSelectWater.Click
         mfUpdating = True
-        Dim sender2 As Button = CType(sender, Button)
+        Dim clickedButton As Button = CType(sender, Button)
 
 
         Dim i, lID As Integer
@@ -654,9 +654,9 @@ Public Class FAnalyse
                     fIsLand = mCurrentAnalysis(lID).IsLand
                     ' One handler serves all three buttons, and the sender decides the filter. The
                     ' total row is always deselected.
-                    If (sender2 Is ButtonSelectAll) _
-                    OrElse (sender2 Is ButtonSelectLand And fIsLand) _
-                    OrElse (sender2 Is ButtonSelectWater And Not fIsLand) Then
+                    If (clickedButton Is ButtonSelectAll) _
+                    OrElse (clickedButton Is ButtonSelectLand And fIsLand) _
+                    OrElse (clickedButton Is ButtonSelectWater And Not fIsLand) Then
                         .Items(i).Selected = True
                     Else
                         .Items(i).Selected = False
@@ -768,8 +768,8 @@ Public Class FAnalyse
     ''' Passing a checkbox that matches none of the five hides every dropdown.
     ''' </summary>
     Private Sub PanelTop_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelTop.MouseEnter, PictureGraph.MouseEnter
-        Dim heyho As New CheckBox
-        setDropDownsOff(heyho)
+        Dim noMatchingCheckBox As New CheckBox
+        setDropDownsOff(noMatchingCheckBox)
     End Sub
 
     Private Sub FAnalyse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -273,17 +273,17 @@ Public Class FEditor
                 With TileClipboard.getInsertAt
                     atX = .X
                     atY = .Y
-                    Dim LOL As Integer = 0
+                    Dim oddRowShift As Integer = 0
                     If TileClipboard.StartsOdd Then
-                        LOL = -16
+                        oddRowShift = -16
                     End If
                     ' Tiles are 32 px wide and rows are 8 px apart, and odd rows shift right by
                     ' half a tile. For example, atX=3, atY=5 with the view at 0,0 draws at x = 96
-                    ' + 16 = 112 and y = 40, plus the display rect's offset. LOL moves the bitmap
-                    ' back by 16 px when the clipboard block starts on an odd row.
+                    ' + 16 = 112 and y = 40, plus the display rect's offset. oddRowShift moves the
+                    ' bitmap back by 16 px when the clipboard block starts on an odd row.
                     e.Graphics.DrawImageUnscaled( _
                         TileClipboard.HoverBmp, _
-                        (atX * 32) + ((atY And 1) * 16) - mVisibleRect.X * 32 + mScreenDisplayRect.Left + LOL, _
+                        (atX * 32) + ((atY And 1) * 16) - mVisibleRect.X * 32 + mScreenDisplayRect.Left + oddRowShift, _
                         atY * 8 - mVisibleRect.Y * 8 + mScreenDisplayRect.Top _
                     )
                 End With

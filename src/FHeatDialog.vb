@@ -131,8 +131,8 @@ Public Class FHeatDialog
 		For mx = 0 To mw - 1
 			For my = 0 To mh - 1
 
-				' The pen takes this tile's colour at the current Transparecy.
-				pn.Color = fromHeatMap(Map.GetTileNo(mx, my, mw))(fromHeatMap.Transparecy)
+				' The pen takes this tile's colour at the current Transparency.
+				pn.Color = fromHeatMap(Map.GetTileNo(mx, my, mw))(fromHeatMap.Transparency)
 				' Rows are two pixels apart and odd rows shift right by 2 to stagger the tiles,
 				' e.g. mx=3, my=5 gives cx=14, cy=10.
 				cx = 4 * mx + (my And 1) * 2
@@ -198,13 +198,13 @@ Public Class FHeatDialog
 
 	Private Sub AlphaTrack_Scroll(ByVal sender As Object, ByVal e As EventArgs) Handles AlphaTrack.Scroll
 		' Set Level Of Transparency
-		mHeatMap.Transparecy = AlphaTrack.Value
-		LabelAlphaValue.Text = "Blend Gfx " & mHeatMap.TransPercent.ToString & "% (a=" & mHeatMap.Transparecy & ")"
+		mHeatMap.Transparency = AlphaTrack.Value
+		LabelAlphaValue.Text = "Blend Gfx " & mHeatMap.TransPercent.ToString & "% (a=" & mHeatMap.Transparency & ")"
 	End Sub
 
 	Private Sub AlphaTrack_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles AlphaTrack.ValueChanged
 		' ValueChanged comes before Scroll, so the new transparency is stored here for the redraw.
-		If Not mfLoading Then mHeatMap.Transparecy = AlphaTrack.Value
+		If Not mfLoading Then mHeatMap.Transparency = AlphaTrack.Value
 		RefreshHeatMap()
 		Invalidate()
 	End Sub

@@ -347,12 +347,12 @@ Partial Public Class FMapMakerMain
                 MenuItemGrid.Checked = state
                 ' TerrainPaint, ResourcePaint, OverlayPaint
             Case menuTerrainIndex To menuArrowIndex
-                Dim erk As Integer = menuTerrainIndex
+                Dim buttonIndex As Integer = menuTerrainIndex
                 Do
-                    tbar.Buttons(erk).Pushed = False
-                    MenuItemBrushes.MenuItems(erk - menuTerrainIndex).Checked = False
-                    erk += 1
-                Loop Until erk > menuArrowIndex
+                    tbar.Buttons(buttonIndex).Pushed = False
+                    MenuItemBrushes.MenuItems(buttonIndex - menuTerrainIndex).Checked = False
+                    buttonIndex += 1
+                Loop Until buttonIndex > menuArrowIndex
                 tbar.Buttons(lIndex).Pushed = True
                 MenuItemBrushes.MenuItems(lIndex - menuTerrainIndex).Checked = True
                 Dim editor As FEditor = Me.ActiveEditorChild
@@ -373,12 +373,12 @@ Partial Public Class FMapMakerMain
 
                 ' Brush Size1..4
             Case menuBrush1Index To menuBrush4Index
-                Dim erk As Integer = menuBrush1Index
+                Dim buttonIndex As Integer = menuBrush1Index
                 Do
-                    tbar.Buttons(erk).Pushed = False
-                    MenuItemBrushSizes.MenuItems(erk - menuBrush1Index).Checked = False
-                    erk += 1
-                Loop Until erk > menuBrush4Index
+                    tbar.Buttons(buttonIndex).Pushed = False
+                    MenuItemBrushSizes.MenuItems(buttonIndex - menuBrush1Index).Checked = False
+                    buttonIndex += 1
+                Loop Until buttonIndex > menuBrush4Index
                 tbar.Buttons(lIndex).Pushed = True
                 MenuItemBrushSizes.MenuItems(lIndex - menuBrush1Index).Checked = True
                 Dim editor As FEditor = Me.ActiveEditorChild

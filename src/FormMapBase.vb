@@ -253,7 +253,7 @@ Public Class FormMapBase
         Dim aPoint(1) As Point
         Dim aTile As Tile
         Dim x As Integer
-        Dim y1 As Integer
+        Dim x1 As Integer
         Dim y As Integer
         For x = 0 To lWidth - 1
             For y = 0 To lHeight - 1
@@ -261,12 +261,12 @@ Public Class FormMapBase
                 myPen.Color = terrainColor(aTile.TerrainFill)
 
                 ' Tile (3,5) gives 6 + 1 = 7, so its line runs from (7,5) to (8,5).
-                y1 = x * 2 + (y And 1)
+                x1 = x * 2 + (y And 1)
 
 
-                aPoint(0).X = y1
+                aPoint(0).X = x1
                 aPoint(0).Y = y
-                aPoint(1).X = y1 + 1
+                aPoint(1).X = x1 + 1
                 aPoint(1).Y = y
                 g.DrawLines(myPen, aPoint)
             Next

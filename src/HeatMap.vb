@@ -13,9 +13,9 @@ Public Class HeatMap
     ''' </summary>
     Private mlAlphaLevel As Integer = 160   'Default transparency level for lighter color
 
-    Property Transparecy() As Integer
+    Property Transparency() As Integer
         Get
-            Transparecy = mlAlphaLevel
+            Transparency = mlAlphaLevel
         End Get
         Set(ByVal value As Integer)
             ' Keeps the value inside the 0 to 255 alpha range.

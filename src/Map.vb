@@ -970,7 +970,7 @@ Public Class Map
             Dim lNewFileSize As Integer = mRecordByteArray.Length + lIncreaseBy
 
             'Output file length must be computed for arraycopy
-            Dim reccord(lNewFileSize - 1) As Byte
+            Dim recordByteArray(lNewFileSize - 1) As Byte
             Dim tilestart As Int32
 
             tilestart = mlTILEstartbyte
@@ -991,21 +991,21 @@ Public Class Map
             ' This copies the loaded bytes up to the TILE count field. The height and width
             ' are written into this copy afterwards, so they must come after it or the copy
             ' would overwrite them.
-            Array.Copy(mRecordByteArray, 0, reccord, 0, tilestart)
+            Array.Copy(mRecordByteArray, 0, recordByteArray, 0, tilestart)
 
             ' write back edited map data to array
             ' 4 byte Height and Width data
             Array.Copy(BitConverter.GetBytes( _
-                mlHeight), 0, reccord, _
+                mlHeight), 0, recordByteArray, _
                 mlWMAPstartbyte, 4)
             ' Width goes back doubled, at 20 bytes past the height, matching how
             ' ReadMAPAttributes read it: a width of 50 is stored as 100.
             Array.Copy(BitConverter.GetBytes( _
                 mlWidth * 2 _
-                ), 0, reccord, mlWMAPstartbyte + 20, 4)
+                ), 0, recordByteArray, mlWMAPstartbyte + 20, 4)
 
             Array.Copy(BitConverter.GetBytes(mlTILENo), _
-               0, reccord, tilestart, 4)
+               0, recordByteArray, tilestart, 4)
             tilestart += 4
 
             Dim iTileNo As Integer
@@ -1015,10 +1015,10 @@ Public Class Map
 
                 Array.Copy(BitConverter.GetBytes( _
                            mlTILElength), _
-                           0, reccord, tilestart, 4)
+                           0, recordByteArray, tilestart, 4)
                 tilestart += 4
 
-                Array.Copy(mTileArray(iTileNo).getByteArrayForWrite(mMode), 0, reccord, tilestart, mlTILElength)
+                Array.Copy(mTileArray(iTileNo).getByteArrayForWrite(mMode), 0, recordByteArray, tilestart, mlTILElength)
                 tilestart += mlTILElength
             Next
 
@@ -1033,7 +1033,7 @@ Public Class Map
             End If
 
             ' copy the remaining data behind the tiles
-            Array.Copy(mRecordByteArray, mlCONTstartbyte, reccord, tilestart, reccord.Length - tilestart)
+            Array.Copy(mRecordByteArray, mlCONTstartbyte, recordByteArray, tilestart, recordByteArray.Length - tilestart)
 
             ' The bytes from the CONT tag to the end of the loaded file were copied in after
             ' the new tile data. This only lines up because CONT directly follows the TILE
@@ -1041,7 +1041,7 @@ Public Class Map
             ' whole record is built.
             stream = New FileStream(sFilename, FileMode.Create)
             writer = New BinaryWriter(stream)
-            writer.Write(reccord)
+            writer.Write(recordByteArray)
 
             ' The path is only updated after a successful write, so FileExt and the mode
             ' checks follow the file that was actually saved.
@@ -1575,12 +1575,12 @@ Public Class Map
         End If
 
 
-        ' The old tiles are kept in reccord while mTileArray is rebuilt to the new size.
-        Dim reccord() As Tile
+        ' The old tiles are kept in oldTileArray while mTileArray is rebuilt to the new size.
+        Dim oldTileArray() As Tile
         Dim offsetColPosition, offsetRowPosition, lTileno As Integer
 
-        ReDim reccord(mTileArray.Length - 1)
-        Array.Copy(mTileArray, reccord, mTileArray.Length)
+        ReDim oldTileArray(mTileArray.Length - 1)
+        Array.Copy(mTileArray, oldTileArray, mTileArray.Length)
 
         ' mlTILENoOld keeps the count that was loaded, so write2file grows or shrinks the file
         ' by the difference.
@@ -1598,14 +1598,14 @@ Public Class Map
 
                 ' Rectangle.Contains treats the right and bottom edges as exclusive, so with
                 ' X=2 and Width=50 the old tiles land on columns 2 to 51. offsetRect must fit
-                ' inside the old map, or the index into reccord runs out of range.
+                ' inside the old map, or the index into oldTileArray runs out of range.
                 If offsetRect.Contains(offsetColPosition, offsetRowPosition) Then
 
                     ' The source index uses Me.GetTileNo, which still works with the old
                     ' mlWidth because mlWidth is only updated after both loops. For example,
                     ' with an old width of 50 and offsetRect at X=2, Y=4, new tile (10,6)
                     ' comes from old (8,2), which is old tile 2*50+8 = 108.
-                    mTileArray(lTileno) = reccord( _
+                    mTileArray(lTileno) = oldTileArray( _
                         Me.GetTileNo(offsetColPosition - offsetRect.X, offsetRowPosition - offsetRect.Y))
                     mTileArray(lTileno).XCoOrd = offsetColPosition
                     mTileArray(lTileno).YCoOrd = offsetRowPosition
