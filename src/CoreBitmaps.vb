@@ -40,7 +40,6 @@ Public Class CoreBitmaps
         'Purpose : Uses Freeimage.dll to load pcx files into a bitmap.
         Try
             Dim iType As freeImage_Wrapper.FIF = freeImage_Wrapper.FIF.FIF_PCX
-            Dim FreeImage As New freeImage_Wrapper()
 
             'Load PCX image using Freeimage.dll
             Dim loadedbitmap As IntPtr = freeImage_Wrapper.FreeImage_Load(iType, iFileName, 0)

@@ -339,7 +339,7 @@ Partial Public Class FMapMakerMain
                     Editor.State.GridToggle = state
                     ' Item 0 of the editor's context menu is its grid entry and is kept in step
                     ' with the toolbar.
-                    CType(Editor.ContextMenuEdit, ContextMenu).MenuItems(0).Checked = state
+                    Editor.ContextMenuEdit.MenuItems(0).Checked = state
                     ' grid changes
                     Editor.Invalidate()
                 End If
@@ -435,7 +435,7 @@ Partial Public Class FMapMakerMain
                         MapPropertyPage.showPropertyPage(Editor.Map)
 
                         ' Item 9 of the editor's context menu is its map-properties entry.
-                        CType(Editor.ContextMenuEdit, ContextMenu).MenuItems(9).Checked = True
+                        Editor.ContextMenuEdit.MenuItems(9).Checked = True
                     End If
                     MenuItemMapProperties.Checked = True
                 Else
@@ -449,7 +449,7 @@ Partial Public Class FMapMakerMain
                         TilePropertyPage.showPropertyPage(Editor)
 
                         ' Item 8 of the editor's context menu is its tile-properties entry.
-                        CType(Editor.ContextMenuEdit, ContextMenu).MenuItems(8).Checked = True
+                        Editor.ContextMenuEdit.MenuItems(8).Checked = True
                     End If
                     MenuItemTileProperties.Checked = True
                 Else

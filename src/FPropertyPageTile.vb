@@ -250,8 +250,7 @@ Public Class FPropertyPageTile
 		Me.Close()
 	End Sub
 	Private Sub FPropertyPageTile_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-		Dim tmpMgr As FMapMakerMain = Globals.MapMakerMain
-		With tmpMgr
+		With Globals.MapMakerMain
 			Dim tmpEditor As FEditor = .ActiveEditorChild
 			' Toolbar and menu state are reset only while an editor child is active.
 			If Not tmpEditor Is Nothing Then
@@ -262,7 +261,6 @@ Public Class FPropertyPageTile
 				' Tile Properties
 			End If
 		End With
-		tmpMgr = Nothing
 	End Sub
 	Private Sub FPropertyPageTile_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		Globals.Options.PrefsTilePage.Location = Me.Location

@@ -121,8 +121,8 @@ Public Class FResizeDialog
 
         ' This is screen pixels per unit of the new map. Example: ScreenWidth 600 and new width
         ' 200 give 3.0, so an old width of 160 shows as 480 pixels.
-        Dim myoldx As Double = CType(ScreenWidth / mlNewWidth, Double)
-        Dim myoldy As Double = CType(ScreenHeight / mlNewHeight, Double)
+        Dim myoldx As Double = ScreenWidth / mlNewWidth
+        Dim myoldy As Double = ScreenHeight / mlNewHeight
         Dim myoldW As Integer = Convert.ToInt32(myoldx * mlCurrentWidth)
         Dim myoldH As Integer = Convert.ToInt32(myoldy * mlCurrentHeight)
         Dim myNewOffX As Integer = Convert.ToInt32(myoldx * mlNewOffsetLeft)
@@ -191,8 +191,8 @@ Public Class FResizeDialog
             Exit Sub
         End If
 
-        Dim myScaleX As Double = CType(ScreenWidth / mlNewWidth, Double)
-        Dim myScaleY As Double = CType(ScreenHeight / mlNewHeight, Double)
+        Dim myScaleX As Double = ScreenWidth / mlNewWidth
+        Dim myScaleY As Double = ScreenHeight / mlNewHeight
         Dim myoldW As Integer = Convert.ToInt32(myScaleX * mlCurrentWidth)
         Dim myoldH As Integer = Convert.ToInt32(myScaleY * mlCurrentHeight)
 
@@ -407,11 +407,9 @@ Public Class FResizeDialog
         ' are halved back here. Height is not halved. Example: old width 80, left offset 4 gives a
         ' map rectangle at X 2 with width 40.
         Dim myRect As New Rectangle(mlNewOffsetLeft \ 2, mlNewOffsetTop, mlCurrentWidth \ 2, mlCurrentHeight)
-        Dim ol As Integer = mCurrentEditor.Map.NoOfTiles
-        Dim myIslanders As Integer
         ' The new width is halved back to map columns. An odd mlNewWidth would lose its last unit
         ' here, so the even-value checks must hold.
-        myIslanders = mCurrentEditor.Map.ResizeMap(mlNewWidth \ 2, mlNewHeight, myRect)
+        mCurrentEditor.Map.ResizeMap(mlNewWidth \ 2, mlNewHeight, myRect)
 
         mCurrentEditor.InitialiseMap()  ' reinitialise FEditor
         ' If the map did not reload after ResizeMap, the dialog closes with Abort and no preview
@@ -426,10 +424,8 @@ Public Class FResizeDialog
         Dim myMapName As String = mCurrentEditor.Map.Name
         Globals.Output.AddMessage(myMapName, _
             "Resized Map: " & _
-                FenreTorPublic.Cords2String(CType(mlCurrentWidth, Integer), _
-                CType(mlCurrentHeight, Integer)) & " => " & _
-                FenreTorPublic.Cords2String(CType(mlNewWidth, Integer), _
-                CType(mlNewHeight, Integer)))
+                FenreTorPublic.Cords2String(mlCurrentWidth, mlCurrentHeight) & " => " & _
+                FenreTorPublic.Cords2String(mlNewWidth, mlNewHeight))
         Globals.MapMakerMain.updateStatusPanelMap(myMapName, mlNewWidth, mlNewHeight)
 
     End Sub

@@ -67,7 +67,7 @@ Public Class FormMapBase
             ' The map's width is weighted by four against its height. For a 10x20 map this gives
             ' 2.0, and in 300x100 bounds (ratio 3) the height is kept: 100 high and 200 wide.
             ' ownerMap must already be set by setOwner.
-            TempRatio = CType((ownerMap.Width * 4), Double) / CType(ownerMap.Height, Double)
+            TempRatio = ownerMap.Width * 4 / ownerMap.Height
             If TempRatio > mScreenBoundsRect.Width / mScreenBoundsRect.Height Then
                 tempWidth = mScreenBoundsRect.Width
                 tempY = Convert.ToInt32(tempWidth / TempRatio)
@@ -102,7 +102,7 @@ Public Class FormMapBase
         Dim TempRatio As Double
         ' Here width is weighted by two, and the bounds rectangle itself is left unchanged. For
         ' 200x100 the ratio is 4, and the result is always centred within the old bounds.
-        TempRatio = CType((lNewWidth * 2), Double) / CType(lNewHeight, Double)
+        TempRatio = lNewWidth * 2 / lNewHeight
         If TempRatio > mScreenBoundsRect.Width / mScreenBoundsRect.Height Then
             tempWidth = mScreenBoundsRect.Width
             tempY = Convert.ToInt32(tempWidth / TempRatio)
@@ -317,7 +317,7 @@ Public Class FormMapBase
                 ' gives x1 = 4 + 2 = 6 and y1 = 6.
                 x1 = x * 4 + (y And 1) * 2
 
-                y1 = (4 * y) \ 2
+                y1 = y * 2
 
                 aPoint(0).X = x1 + 1
                 aPoint(0).Y = y1
@@ -418,15 +418,15 @@ Public Class FormMapBase
         ' Tile size is kept fractional so errors do not build up across the grid. A 200 pixel
         ' width over 50 tiles is 4.0; with Left 10, screenX 109 gives 99 / 4 = 24.75, which floors
         ' to tile 24.
-        lTileSizeX = CType(mScreenDisplayRect.Width, Double) / tilesInX
-        lTileSizeY = CType(mScreenDisplayRect.Height, Double) / tilesInY
+        lTileSizeX = mScreenDisplayRect.Width / tilesInX
+        lTileSizeY = mScreenDisplayRect.Height / tilesInY
 
         screenX -= mScreenDisplayRect.X
         screenY -= mScreenDisplayRect.Y
 
         'Now we want to work out which tile it is
-        lTileY = Convert.ToInt32(Math.Floor(CType(screenY / lTileSizeY, Double)))
-        lTileX = Convert.ToInt32(Math.Floor(CType(screenX / lTileSizeX, Double)))
+        lTileY = Convert.ToInt32(Math.Floor(screenY / lTileSizeY))
+        lTileX = Convert.ToInt32(Math.Floor(screenX / lTileSizeX))
 
         tileX = lTileX
         tileY = lTileY

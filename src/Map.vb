@@ -1022,12 +1022,6 @@ Public Class Map
                 tilestart += mlTILElength
             Next
 
-            Dim siftstartbyte As Int32
-            Dim siftendbyte As Int32
-
-            siftstartbyte = mlCONTstartbyte + lIncreaseBy
-            siftendbyte = tilestart - lIncreaseBy
-
             If DebugSwitch.TraceInfo Then
                 Trace.WriteLine("Continent Data Start: " & CStr(mlCONTstartbyte))
             End If

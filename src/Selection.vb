@@ -366,12 +366,10 @@ Public Class Selection
 
         Dim ci As Integer
         Dim noToRemove As Integer
-        Dim tInd As Integer
         Dim currentTile As Tile
         For ci = 0 To mSelectedTilesCords.Length - 1
 
-            tInd = ci
-            currentTile = mOwnerEditor.Map(mSelectedTilesCords(tInd).X, mSelectedTilesCords(tInd).Y)
+            currentTile = mOwnerEditor.Map(mSelectedTilesCords(ci).X, mSelectedTilesCords(ci).Y)
 
             If currentTile.TerrainPlus = terrainID Then
                 toRemove(noToRemove) = ci
@@ -404,12 +402,10 @@ Public Class Selection
 
         Dim ci As Integer
         Dim noToRemove As Integer
-        Dim tInd As Integer
         Dim currentTile As Tile
         For ci = 0 To mSelectedTilesCords.Length - 1
 
-            tInd = ci
-            currentTile = mOwnerEditor.Map(mSelectedTilesCords(tInd).X, mSelectedTilesCords(tInd).Y)
+            currentTile = mOwnerEditor.Map(mSelectedTilesCords(ci).X, mSelectedTilesCords(ci).Y)
 
             ' Land removes tiles where IsLand is True. Water removes those where it is False.
             If (RemoveType = WaterOrLand.Land) = currentTile.IsLand Then

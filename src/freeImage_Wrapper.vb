@@ -15,9 +15,6 @@ Public Class freeImage_Wrapper
         FIF_PCX = 10
     End Enum
 
-    Public Sub New()
-    End Sub
-
     ''' <summary>
     ''' Returns the FreeImage bitmap, a pointer, or IntPtr.Zero when the file can't be decoded. The
     ''' path is handed on with the platform's separators.
