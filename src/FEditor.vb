@@ -275,7 +275,7 @@ Public Class FEditor
                     atY = .Y
                     Dim oddRowShift As Integer = 0
                     If TileClipboard.StartsOdd Then
-                        oddRowShift = -16
+                        oddRowShift = -TileWidthHalf
                     End If
                     ' Tiles are 32 px wide and rows are 8 px apart, and odd rows shift right by
                     ' half a tile. For example, atX=3, atY=5 with the view at 0,0 draws at x = 96
@@ -283,8 +283,8 @@ Public Class FEditor
                     ' bitmap back by 16 px when the clipboard block starts on an odd row.
                     e.Graphics.DrawImageUnscaled( _
                         TileClipboard.HoverBmp, _
-                        (atX * 32) + ((atY And 1) * 16) - mVisibleRect.X * 32 + mScreenDisplayRect.Left + oddRowShift, _
-                        atY * 8 - mVisibleRect.Y * 8 + mScreenDisplayRect.Top _
+                        (atX * TileWidth) + ((atY And 1) * TileWidthHalf) - mVisibleRect.X * TileWidth + mScreenDisplayRect.Left + oddRowShift, _
+                        atY * TileHeightHalf - mVisibleRect.Y * TileHeightHalf + mScreenDisplayRect.Top _
                     )
                 End With
 

@@ -153,10 +153,10 @@ Public Class FormMainMapBase
         ' Tiles are laid out staggered: each row moves down 8 px (half a tile height), and odd
         ' rows shift right by 16 px (half a tile width). For example, relative tile (2,3) lands at
         ' X = 2*32 + 16 = 80 and Y = 3*8 = 24, offset by the display origin.
-        ImageDestRect.X = tileX * 32 + (tileY And 1) * 16 + mScreenDisplayRect.X
-        ImageDestRect.Width = 32
-        ImageDestRect.Y = tileY * 8 + mScreenDisplayRect.Y
-        ImageDestRect.Height = 16
+        ImageDestRect.X = tileX * TileWidth + (tileY And 1) * TileWidthHalf + mScreenDisplayRect.X
+        ImageDestRect.Width = TileWidth
+        ImageDestRect.Y = tileY * TileHeightHalf + mScreenDisplayRect.Y
+        ImageDestRect.Height = TileHeight
     End Function
     Protected Sub drawBorderAroundDisplayRect(ByVal g As Graphics)
         ControlPaint.DrawBorder3D(g, mScreenDisplayRect, Border3DStyle.Etched)
@@ -170,8 +170,8 @@ Public Class FormMainMapBase
         mScreenDisplayRect = visibleRect
         ' Rows overlap by half their height, so the display holds Height \ 8 rows but only Width \
         ' 32 columns. For example, 640x480 pixels gives 20 columns and 60 rows.
-        mVisibleRect.Width = visibleRect.Width \ 32
-        mVisibleRect.Height = visibleRect.Height \ 8
+        mVisibleRect.Width = visibleRect.Width \ TileWidth
+        mVisibleRect.Height = visibleRect.Height \ TileHeightHalf
     End Sub
     Public ReadOnly Property ScreenWidth() As Integer
         Get
@@ -213,46 +213,42 @@ Public Class FormMainMapBase
         Dim tileviewX, tileviewY As Integer
 
         ' Translate screen coordinates to visible coordinates
-        screenX += mVisibleRect.Left * 32 - mScreenDisplayRect.Left
-        screenY += mVisibleRect.Top * 8 - mScreenDisplayRect.Top
+        screenX += mVisibleRect.Left * TileWidth - mScreenDisplayRect.Left
+        screenY += mVisibleRect.Top * TileHeightHalf - mScreenDisplayRect.Top
 
         ' screencoordinates translates to tile indexes XX32 and YY16
         ' But going to tile coordinates coordinates YY will not be doubled 
         ' if we are counting from a result of an odd number of 16. Then positioning is
         ' translated zigzag
         ' Let's follow the grid to see this
-        tileviewX = screenX \ 32
+        tileviewX = screenX \ TileWidth
         ' Each 16-px band holds two staggered rows, so the band index is doubled. The mouse map
         ' offset then picks the neighbouring row or column.
-        tileviewY = (screenY \ 16) * 2
+        tileviewY = (screenY \ TileHeight) * 2
 
         ' Now we have tile coordinates in view mode. These needs to be translated to map mode
 
         ' Time to calculate adjustment
         ' This can be done by checking the colors of one 32X16 rectangle
         ' of the mouse map, where each color identifies one piece of the area.
-        Dim xInTile As Integer = Math.Abs(screenX Mod 32)
-        Dim yInTile As Integer = Math.Abs(screenY Mod 16)
+        Dim xInTile As Integer = Math.Abs(screenX Mod TileWidth)
+        Dim yInTile As Integer = Math.Abs(screenY Mod TileHeight)
 
         ' Now we have found the adjustment
         Dim color As System.Drawing.Color = getPixelColorInMousemap(xInTile, yInTile)
         Dim GfxValue As Integer = color.ToArgb()
 
-        ' Red
-        If GfxValue = -65536 Then
+        If GfxValue = MouseMapRed Then
             xOffset = -1
             yOffset = -1
 
-            ' Yellow
-        ElseIf GfxValue = -256 Then
+        ElseIf GfxValue = MouseMapYellow Then
             yOffset = -1
 
-            ' Blue
-        ElseIf GfxValue = -16776961 Then
+        ElseIf GfxValue = MouseMapBlue Then
             yOffset = 1
 
-            ' Green
-        ElseIf GfxValue = -16711936 Then
+        ElseIf GfxValue = MouseMapGreen Then
             xOffset = -1
             yOffset = 1
 

@@ -59,7 +59,7 @@ Public Class TileClipboard
             If Not bmpHoverArea Is Nothing Then bmpHoverArea.Dispose()
             ' Each column is 32 px plus 16 for the odd-row shift, and rows are 8 px apart plus 8.
             ' For example, Width 3 and Height 4 give 144 x 48.
-            bmpHoverArea = New Bitmap(32 * (mSelectedAreaRect.Width + 1) + 16, 8 * (mSelectedAreaRect.Height + 1) + 8, Imaging.PixelFormat.Format32bppArgb)
+            bmpHoverArea = New Bitmap(TileWidth * (mSelectedAreaRect.Width + 1) + TileWidthHalf, TileHeightHalf * (mSelectedAreaRect.Height + 1) + TileHeightHalf, Imaging.PixelFormat.Format32bppArgb)
             Dim g As Graphics = Graphics.FromImage(bmpHoverArea)
             g.Clear(Color.Empty)
 
@@ -67,8 +67,8 @@ Public Class TileClipboard
             For i = 0 To mSelectedTiles.Length - 1
                 ' Parity comes from the absolute row (relative Y plus the rectangle's Y), so tiles
                 ' on odd map rows move 16 px right.
-                lTempX = mSelectedTiles(i).XCoOrd * 32 + (((mSelectedTiles(i).YCoOrd + mSelectedAreaRect.Y) And 1) * 16)
-                lTempY = mSelectedTiles(i).YCoOrd * 8
+                lTempX = mSelectedTiles(i).XCoOrd * TileWidth + (((mSelectedTiles(i).YCoOrd + mSelectedAreaRect.Y) And 1) * TileWidthHalf)
+                lTempY = mSelectedTiles(i).YCoOrd * TileHeightHalf
                 g.DrawImageUnscaled(sharedGFX.getBmapHoverTile(), lTempX, lTempY)
             Next
             g.Dispose()

@@ -219,8 +219,8 @@ Public Class sharedGFX
         mGridColor = Color.FromArgb(&HFF, 0, &HFF)
 
         ' Number of 32-pixel tile columns and 16-pixel rows covering the padded screen size.
-        cCol = maxXYscreen.X \ 32
-        cRow = maxXYscreen.Y \ 16
+        cCol = maxXYscreen.X \ TileWidth
+        cRow = maxXYscreen.Y \ TileHeight
 
         bmpGrid = New Bitmap(maxXYscreen.X, maxXYscreen.Y, PixelFormat.Format32bppArgb)
         gMapGFX = Graphics.FromImage(bmpGrid)
