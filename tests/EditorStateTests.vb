@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 6 (paint terrain) and 7 (paint resources): each editor's EditorState, set from the toolbar.
+''' Painting terrain and resources: each editor's EditorState, set from the toolbar.
 ''' </summary>
 Public Class EditorStateTests
 

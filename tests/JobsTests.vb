@@ -1,5 +1,5 @@
 ''' <summary>
-''' The other jobs of the running program, each through its menu or form as a user runs it.
+''' The program's other work, each through its menu or form as a user runs it.
 ''' </summary>
 Public Class JobsTests
 

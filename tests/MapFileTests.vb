@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 2 (open), 3 (the tile under the mouse) and 5 (save): the Tile record read and written back.
+''' Opening a map, the tile under the mouse, and saving: the Tile record read and written back.
 ''' </summary>
 Public Class MapFileTests
 

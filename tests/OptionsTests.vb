@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 17 (options): the colour picker of Tools > Options.
+''' Tools > Options: its colour picker.
 ''' </summary>
 Public Class OptionsTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 1 (start) and job 19 (help).
+''' Starting the program, and its help.
 ''' </summary>
 Public Class StartTests
 
