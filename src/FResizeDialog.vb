@@ -121,12 +121,12 @@ Public Class FResizeDialog
 
         ' This is screen pixels per unit of the new map. Example: ScreenWidth 600 and new width
         ' 200 give 3.0, so an old width of 160 shows as 480 pixels.
-        Dim myoldx As Double = ScreenWidth / mlNewWidth
-        Dim myoldy As Double = ScreenHeight / mlNewHeight
-        Dim myoldW As Integer = Convert.ToInt32(myoldx * mlCurrentWidth)
-        Dim myoldH As Integer = Convert.ToInt32(myoldy * mlCurrentHeight)
-        Dim myNewOffX As Integer = Convert.ToInt32(myoldx * mlNewOffsetLeft)
-        Dim myNewOffY As Integer = Convert.ToInt32(myoldy * mlNewOffsetTop)
+        Dim myScaleX As Double = ScreenWidth / mlNewWidth
+        Dim myScaleY As Double = ScreenHeight / mlNewHeight
+        Dim myoldW As Integer = Convert.ToInt32(myScaleX * mlCurrentWidth)
+        Dim myoldH As Integer = Convert.ToInt32(myScaleY * mlCurrentHeight)
+        Dim myNewOffX As Integer = Convert.ToInt32(myScaleX * mlNewOffsetLeft)
+        Dim myNewOffY As Integer = Convert.ToInt32(myScaleY * mlNewOffsetTop)
 
         Dim x, y, w, h As Integer
         Dim sx, sy, sw, sh As Integer

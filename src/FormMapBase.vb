@@ -233,8 +233,8 @@ Public Class FormMapBase
         Dim g As Graphics
         Dim bmp As Bitmap
 
-        Dim mSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
-        If mSetRedrawProgressBar Then
+        Dim fSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
+        If fSetRedrawProgressBar Then
             With lRedrawProgressBar
                 ' One step per column.
                 .Maximum = lWidth
@@ -270,12 +270,12 @@ Public Class FormMapBase
                 aPoint(1).Y = y
                 g.DrawLines(myPen, aPoint)
             Next
-            If mSetRedrawProgressBar Then lRedrawProgressBar.PerformStep()
+            If fSetRedrawProgressBar Then lRedrawProgressBar.PerformStep()
         Next
 
         myPen.Dispose()
         g.Dispose()
-        If mSetRedrawProgressBar Then lRedrawProgressBar.Visible = False
+        If fSetRedrawProgressBar Then lRedrawProgressBar.Visible = False
         Return bmp
     End Function
 
@@ -287,8 +287,8 @@ Public Class FormMapBase
         Dim g As Graphics
         Dim bmp As Bitmap
 
-        Dim mSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
-        If mSetRedrawProgressBar Then
+        Dim fSetRedrawProgressBar As Boolean = (lRedrawProgressBar IsNot Nothing)
+        If fSetRedrawProgressBar Then
             With lRedrawProgressBar
                 ' One step per column.
                 .Maximum = lWidth
@@ -333,12 +333,12 @@ Public Class FormMapBase
                 aPoint(5).Y = y1 + 2
                 g.DrawLines(myPen, aPoint)
             Next
-            If mSetRedrawProgressBar Then lRedrawProgressBar.PerformStep()
+            If fSetRedrawProgressBar Then lRedrawProgressBar.PerformStep()
         Next
 
         myPen.Dispose()
         g.Dispose()
-        If mSetRedrawProgressBar Then lRedrawProgressBar.Visible = False
+        If fSetRedrawProgressBar Then lRedrawProgressBar.Visible = False
         Return bmp
     End Function
 

@@ -210,13 +210,13 @@ Public Class sharedGFX
         Dim SlopeM As Double 'as double
         Dim cCol, cRow As Integer
         Dim iCol, iRow As Integer
-        Dim mGridColor As Color
+        Dim gridColor As Color
 
         Trace.WriteLine("Drawing Grid Bitmap")
 
         ' Magenta key colour. The bitmap is filled with it first and it is made transparent after
         ' the lines are drawn, so only the grey lines remain visible.
-        mGridColor = Color.FromArgb(&HFF, 0, &HFF)
+        gridColor = Color.FromArgb(&HFF, 0, &HFF)
 
         ' Number of 32-pixel tile columns and 16-pixel rows covering the padded screen size.
         cCol = maxXYscreen.X \ TileWidth
@@ -226,7 +226,7 @@ Public Class sharedGFX
         gMapGFX = Graphics.FromImage(bmpGrid)
 
         pGrid = New Pen(Color.FromArgb(99, 97, 99), 1)
-        gMapGFX.Clear(mGridColor)
+        gMapGFX.Clear(gridColor)
 
         ScreenXstart = 16 'start of the lts line (to the right of the first tile thefore +16
         ' Evaluates to 0.5, one pixel down per two across, which is the edge slope of a 32x16
@@ -276,7 +276,7 @@ Public Class sharedGFX
         Next iRow
 
         'turn the background into invisibility, transparency, nothingness, cool plasma, blackholes, etc!
-        bmpGrid.MakeTransparent(mGridColor)
+        bmpGrid.MakeTransparent(gridColor)
         mGridTexture = New TextureBrush(bmpGrid)
         bmpGrid.Dispose()
         pGrid.Dispose()
