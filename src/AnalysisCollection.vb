@@ -22,15 +22,12 @@ Public Class AnalysisCollection
         Dim iContNoTotal, i, j As Integer
         ' Each continent is sized for the whole map, since one continent could hold every tile.
         Dim lMaxTileNo As Integer = tileArray.GetUpperBound(0) + 1
-        Dim lTempNo As Integer
-        Dim lTotalConts As Integer
         Dim bFoundCont(maxConts - 1) As Boolean
         For iContNoTotal = 0 To lMaxTileNo - 1
             With tileArray(iContNoTotal)
                 If Not bFoundCont(.Continent) Then
                     bFoundCont(.Continent) = True
                     Me.Add(New AnalysisContinent(.Continent, .IsLand, lMaxTileNo, maxResources, maxTerrains))
-                    lTotalConts += 1
                 End If
                 ' Me(...) is the default ItemByContID, so this looks up by ContID, not by list
                 ' position.
@@ -41,7 +38,7 @@ Public Class AnalysisCollection
         For i = 0 To Me.Count - 1
             ' Trims each continent's tile list to its real length; no further AddTile calls may
             ' follow.
-            lTempNo = Me.Item(i).finishAdd
+            Me.Item(i).finishAdd()
         Next
         'now sum up totals...
         mSumOfContinents = New AnalysisContinent(-1, False, lMaxTileNo, maxResources, maxTerrains)

@@ -4,7 +4,6 @@ Imports System.IO
 ''' Holds one TextureBrush per resource, cut from resources.pcx.
 ''' </summary>
 Public Class CoreBitmaps
-    Const DIB_RGB_COLORS As Integer = 0
     Private mResourceBrushes() As TextureBrush
     Private mlNoResourceBrushes As Integer
 
@@ -97,7 +96,6 @@ Public Class CoreBitmaps
         Dim bmpToUse As Bitmap
 
         Dim sFileName, sModLoad As String
-        Dim rSrcRect As Rectangle
         ' Tracing only: IgnoreNulls True is labelled Scenario and False is labelled Core.
         If DebugSwitch.TraceInfo Then
             If IgnoreNulls Then

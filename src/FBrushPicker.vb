@@ -86,7 +86,6 @@ Partial Public Class FBrushPicker
 
    Private Sub setDialogInfo(ByVal editorOwner As FEditor)
       Dim brushNames() As String
-      Dim nItems As Integer
       Dim ii As Integer
 
       Select Case mPickMode

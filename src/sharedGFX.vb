@@ -342,11 +342,9 @@ Public Class sharedGFX
     End Sub
 
     Private Shared Sub initTerrainGfx(ByVal bmapTile As Bitmap)
-        Dim gMaster As Graphics
         Dim gTile As Graphics
         Dim bmapMapGfx1 As Bitmap
         Dim bmapTerrainTile As Bitmap
-        Dim rectLoc As Rectangle
         Dim iTerType As Integer
 
 
@@ -423,7 +421,6 @@ Public Class sharedGFX
         ' overlay is drawn only when its own flag and SwitchAll are both set; otherwise the flat
         ' colour tile is used.
         Dim gTile As Graphics
-        Dim bmapTerrainTile As Bitmap
         Dim imapBase As Bitmap
         Dim ovlTmp As MapGfxOverlays
         Dim iTerType As Map.terrainType
