@@ -31,8 +31,7 @@ Public Class Continent
 
 #Region "Methods"
     Public Function getByteArray4Write() As Byte()
-        Dim bResult() As Byte
-        Return bResult
+        Return Nothing
     End Function
 #End Region
 End Class

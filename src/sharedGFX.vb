@@ -615,13 +615,11 @@ Public Class sharedGFX
 
 
     Public Shared Function getIcon(ByVal mapType As Map.BICMode) As Icon
-        Dim tmpIcon As Icon
-
-        ' Modes outside 0 to 2 return Nothing, because tmpIcon is never assigned.
+        ' Modes outside 0 to 2 return Nothing.
         If mapType >= 0 And mapType <= 2 Then
             Return mIcons(mapType) 'return the icon of the current mode cool huh ;)
         Else
-            Return tmpIcon 'shit happens but the program won/'t crash on it ;P
+            Return Nothing 'shit happens but the program won/'t crash on it ;P
         End If
 
     End Function
