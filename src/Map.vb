@@ -330,7 +330,7 @@ Public Class Map
             End Select
 
             lByteSearchPos = 4
-            Dim locateTILE As Boolean = False
+            Dim locateGOOD As Boolean = False
             Dim locateTERR As Boolean = False
 
             ' searching for VER# GOOD TERR WMAP (TILE CONT) GAME
@@ -345,18 +345,18 @@ Public Class Map
                     Case "VER#"
                         Trace.WriteLineIf(DebugSwitch.TraceVerbose, "Section: " & sSectionType & " read")
                         ReadVERSIONAttributes(RecordByteArray, lByteSearchPos)
-                        Trace.WriteLineIf(DebugSwitch.TraceWarning, "Mode: " & CType(mMode, BICMode).ToString)
+                        Trace.WriteLineIf(DebugSwitch.TraceWarning, "Mode: " & mMode.ToString)
                     Case "GOOD"
                         Trace.WriteLineIf(DebugSwitch.TraceVerbose, "Section: " & sSectionType & " read")
                         ReadGOODSAttributes(RecordByteArray, lByteSearchPos)
-                        locateTILE = True
+                        locateGOOD = True
                     Case "TERR"
                         Trace.WriteLineIf(DebugSwitch.TraceVerbose, "Section: " & sSectionType & " read")
                         ReadTERRAttributes(RecordByteArray, lByteSearchPos)
                         locateTERR = True
                     Case "WMAP"
                         ' BIX does not always have GOOD section
-                        If Not locateTILE Then
+                        If Not locateGOOD Then
                             ' if lacking GOOD section, init Resource Defaults
                             InitResourceDefaults()
                         End If
