@@ -502,12 +502,7 @@ Public Class Map
         Trace.WriteLineIf(DebugSwitch.TraceVerbose, "Set Resource Defaults")
 
         ' Default Initializer
-        If mMode = BICMode.BIQ Then
-            ' These counts must match NoOfDefaultResources.
-            mlNoOfResources = 26
-        Else
-            mlNoOfResources = 22
-        End If
+        mlNoOfResources = NoOfDefaultResources()
         ' The array has mlNoOfResources + 1 slots, 23 or 27 here. Slot 0 is "None" and file
         ' resource n sits in slot n+1.
         mResourcesArray = New Goods(mlNoOfResources) {}
