@@ -329,11 +329,10 @@ Partial Public Class FMapMakerMain
                 ' grid
             Case menuGridIndex
                 Dim Editor As FEditor = ActiveEditorChild
-                Dim item As ToolBarButton = tbutGrid
                 ' The grid state is read from the button, not flipped here. A toolbar click has
                 ' already toggled the ToggleButton, and MenuItemGrid_Click flips Pushed itself
                 ' before calling in.
-                Dim state As Boolean = item.Pushed
+                Dim state As Boolean = tbutGrid.Pushed
 
                 If Not Editor Is Nothing Then
                     Editor.State.GridToggle = state

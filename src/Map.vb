@@ -1899,21 +1899,18 @@ Public Class Map
     Public Function TerrainResContString(ByVal tileNo As Integer, ByVal fIncRes As Boolean, ByVal fIncCont As Boolean) As String
         ' returns the terrain, bonus and continent information as a string
 
-        Dim lCont, TextRes, TerrInfo As String
-        Dim lTileNo As Integer = tileNo
+        Dim sCont, TextRes As String
 
-        ' When fIncCont is False, lCont stays Nothing, which concatenates as an empty string.
-        If fIncCont Then lCont = " (Cont ID: " & CStr(mTileArray(lTileNo).Continent) & ")"
-        TextRes = GetResource(mTileArray(lTileNo).Resource).Name
+        ' When fIncCont is False, sCont stays Nothing, which concatenates as an empty string.
+        If fIncCont Then sCont = " (Cont ID: " & CStr(mTileArray(tileNo).Continent) & ")"
+        TextRes = GetResource(mTileArray(tileNo).Resource).Name
 
         If TextRes = "None" OrElse fIncRes = False Then
             TextRes = ""
         Else : TextRes = " (" & TextRes & ")"
         End If
 
-        TerrInfo = TerrainBonusString(tileNo) & TextRes & lCont
-
-        Return TerrInfo
+        Return TerrainBonusString(tileNo) & TextRes & sCont
 
     End Function
 
